@@ -11,7 +11,7 @@ Public Class ChapterPracticeForm
     ''' Closing by any route, including the title bar, shows main again.
     ''' </summary>
     Private Sub ChapterPracticeForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        main.Show()
+        MainForm.Show()
     End Sub
 
     Private Sub ChapterPracticeForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -240,7 +240,7 @@ Public Class ChapterPracticeForm
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
-        main.Show()
+        MainForm.Show()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -62,7 +62,7 @@ Public Class ChapterPracticeForm2
         RecurseTree("C:\VFPLX")
         Application.DoEvents()
 200:
-        main.Show()
+        MainForm.Show()
     End Sub
 
     Private Sub ChapterPracticeForm2_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load

@@ -62,13 +62,13 @@ L0:
                 If Val(Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(ksmn.LinkLabel1.Text), 2)) >= 51 Then
                     ' Closes ksmn1, this bar and ksmn, pumping messages between steps, then shows
                     ' main.
-                    ksmn1.Close()
+                    ExamMenuForm.Close()
                     Me.Close()
                     ksmn.Close()
                     System.Windows.Forms.Application.DoEvents()
                     Me.Close()
                     System.Windows.Forms.Application.DoEvents()
-                    main.Show()
+                    MainForm.Show()
                     System.Windows.Forms.Application.DoEvents()
                 Else
                     zhix = MsgBox("您查看成绩信息吗？", 32 + 4 + 256, "提示信息")
@@ -311,13 +311,13 @@ L0:
                     Else
                         ' Declining to view the scores takes the same close-and-return-to-main
                         ' path as the early exit above.
-                        ksmn1.Close()
+                        ExamMenuForm.Close()
                         Me.Close()
                         ksmn.Close()
                         System.Windows.Forms.Application.DoEvents()
                         Me.Close()
                         System.Windows.Forms.Application.DoEvents()
-                        main.Show()
+                        MainForm.Show()
                         System.Windows.Forms.Application.DoEvents()
                     End If
                 End If
@@ -350,7 +350,7 @@ L0:
                 System.Windows.Forms.Application.DoEvents()
                 Me.Hide()
                 System.Windows.Forms.Application.DoEvents()
-                main.Show()
+                MainForm.Show()
                 System.Windows.Forms.Application.DoEvents()
             Case 5 And Label3.Text = "5" And Label5.Text = "00"
                 Timer1.Enabled = False

@@ -43,7 +43,7 @@ Public Class ExamMenuForm
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Close()
         Application.DoEvents()
-        main.Show()
+        MainForm.Show()
     End Sub
 
     ''' <summary>

@@ -55,21 +55,21 @@ Partial Public Class MainForm
                 If Label35.Text <> Label34.Text And ListView1.SelectedItems(0).Index > 1 Then
                     MsgBox("注册前可以试用前2套题!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "提示信息")
                 Else
-                    ksmn1.Label12.Text = "VFP"
-                    ksmn1.Label5.Text = "2766888800" + Microsoft.VisualBasic.Right("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
-                    ksmn1.Label6.Text = "考生" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2))))
+                    ExamMenuForm.Label12.Text = "VFP"
+                    ExamMenuForm.Label5.Text = "2766888800" + Microsoft.VisualBasic.Right("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
+                    ExamMenuForm.Label6.Text = "考生" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2))))
                     Me.Hide()
-                    ksmn1.Show()
+                    ExamMenuForm.Show()
                 End If
             ElseIf Label3.Text = "  笔 试 题 章 节 选 择  " Then
                 If Label35.Text <> Label34.Text And ListView1.SelectedItems(0).Index > 0 Then
                     MsgBox("注册前可以试用〖" + ListView1.Items.Item(0).Text + "〗试题!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "提示信息")
                 Else
-                    zjbst.Label301.Text = "vfp_xzt"
-                    zjbst.Label302.Text = Mid("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
-                    zjbst.Text = "二级VFP 第" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))) + "章笔试"
+                    ChapterPracticeForm.Label301.Text = "vfp_xzt"
+                    ChapterPracticeForm.Label302.Text = Mid("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
+                    ChapterPracticeForm.Text = "二级VFP 第" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))) + "章笔试"
                     Me.Hide()
-                    zjbst.Show()
+                    ChapterPracticeForm.Show()
                 End If
             ElseIf Label3.Text = "  上 机 题 章 节 选 择  " Then
                 If Label35.Text <> Label34.Text And ListView1.SelectedItems(0).Index > 0 Then
@@ -128,21 +128,21 @@ Partial Public Class MainForm
             If Label35.Text <> Label34.Text And ListView1.SelectedItems(0).Index > 1 Then
                 MsgBox("注册前可以试用前2套题!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "提示信息")
             Else
-                ksmn1.Label12.Text = "VFP"
-                ksmn1.Label5.Text = "2766888800" + Microsoft.VisualBasic.Right("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
-                ksmn1.Label6.Text = "考生" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2))))
+                ExamMenuForm.Label12.Text = "VFP"
+                ExamMenuForm.Label5.Text = "2766888800" + Microsoft.VisualBasic.Right("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
+                ExamMenuForm.Label6.Text = "考生" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2))))
                 Me.Hide()
-                ksmn1.Show()
+                ExamMenuForm.Show()
             End If
         ElseIf Label3.Text = "  笔 试 题 章 节 选 择  " Then
             If Label35.Text <> Label34.Text And ListView1.SelectedItems(0).Index > 0 Then
                 MsgBox("注册前可以试用〖" + ListView1.Items.Item(0).Text + "〗试题!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "提示信息")
             Else
-                zjbst.Label301.Text = "vfp_xzt"
-                zjbst.Label302.Text = Mid("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
-                zjbst.Text = "二级VFP 第" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))) + "章笔试"
+                ChapterPracticeForm.Label301.Text = "vfp_xzt"
+                ChapterPracticeForm.Label302.Text = Mid("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
+                ChapterPracticeForm.Text = "二级VFP 第" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))) + "章笔试"
                 Me.Hide()
-                zjbst.Show()
+                ChapterPracticeForm.Show()
             End If
         ElseIf Label3.Text = "  上 机 题 章 节 选 择  " Then
             If Label35.Text <> Label34.Text And ListView1.SelectedItems(0).Index > 0 Then

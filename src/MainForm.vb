@@ -145,7 +145,7 @@ Partial Public Class MainForm
         LinkLabel1.Visible = True    '显示查找按钮
         Label3.Text = "  考 试 模 拟 题 选 择  "
         ListView1.Items.Clear()
-        ksmn1.Label12.Text = "VFP"
+        ExamMenuForm.Label12.Text = "VFP"
         For i = 1 To 79
             ListView1.Items.Add("第" & i & "题", 4)
         Next i
@@ -185,7 +185,7 @@ a:
         ComboBox2.Enabled = False
         ComboBox1.Items.Clear()
         ComboBox1.Items.Add("二级VFP")
-        ksmn1.Label12.Text = "VFP"
+        ExamMenuForm.Label12.Text = "VFP"
         ComboBox2.Items.Clear()
         ComboBox2.Items.Add("二级VFP课堂及模拟")
         Label32.Text = "（40元）"
@@ -232,7 +232,7 @@ a:
         LinkLabel1.Visible = True    '显示查找按钮
         Label3.Text = "  笔 试 题 章 节 选 择  "
         ListView1.Items.Clear()
-        ksmn1.Label12.Text = "VFP"
+        ExamMenuForm.Label12.Text = "VFP"
         ListView1.Items.Add("第1章 VFP 数据库基础", 8)
         ListView1.Items.Add("第2章 VFP 程序设计基础", 8)
         ListView1.Items.Add("第3章 数据库及其操作", 8)
@@ -267,7 +267,7 @@ a:
         LinkLabel1.Visible = True    '显示查找按钮
         Label3.Text = "  上 机 题 章 节 选 择  "
         ListView1.Items.Clear()
-        ksmn1.Label12.Text = "VFP"
+        ExamMenuForm.Label12.Text = "VFP"
         ListView1.Items.Add("第3章 数据库及其操作", 1)
         ListView1.Items.Add("第4章 关系数据库标准语言SQL", 1)
         ListView1.Items.Add("第5章 查询与视图", 1)
