@@ -83,7 +83,9 @@ Public Class OleDbCommand
                 sql.Append(c)
             End If
         Next
-        Dim cmd As New SqliteCommand(sql.ToString(), Connection.Inner)
+        ' LEFT is a join keyword to SQLite: Jet's left(x, n) is called as the quoted function name.
+        Dim text As String = System.Text.RegularExpressions.Regex.Replace(sql.ToString(), "\bleft\s*\(", """left""(", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        Dim cmd As New SqliteCommand(text, Connection.Inner)
         For i As Integer = 0 To Parameters.Values.Count - 1
             cmd.Parameters.AddWithValue("@p" & (i + 1), Parameters.Values(i))
         Next
