@@ -1,0 +1,56 @@
+' Runs each job through the program's own forms under Xvfb, with the data files made next to this
+' runner, and prints "N passed, N failed".
+Imports ExamClient.My
+
+Module Program
+    Private passed, failed As Integer
+
+    Function Main() As Integer
+        Run("written exam chapter 1: answer, then the score view marks it", AddressOf WrittenChapterMarksAnswer)
+        Console.WriteLine(passed & " passed, " & failed & " failed")
+        Return If(failed = 0, 0, 1)
+    End Function
+
+    Private Sub Run(ByVal name As String, ByVal test As Action)
+        Try
+            test()
+            passed += 1
+            Console.WriteLine("PASS " & name)
+        Catch ex As Exception
+            failed += 1
+            Console.WriteLine("FAIL " & name & ": " & ex.ToString())
+        End Try
+    End Sub
+
+    Private Sub Check(ByVal ok As Boolean, ByVal what As String)
+        If Not ok Then Throw New Exception(what)
+    End Sub
+
+    Private Function Find(Of T As Control)(ByVal parent As Control) As List(Of T)
+        Dim found As New List(Of T)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T Then found.Add(DirectCast(c, T))
+            found.AddRange(Find(Of T)(c))
+        Next
+        Return found
+    End Function
+
+    ' As MainForm.2 opens chapter 1 of the written exam.
+    Private Sub WrittenChapterMarksAnswer()
+        Dim f = MyProject.Forms.ChapterPracticeForm
+        f.Label301.Text = "vfp_xzt"
+        f.Label302.Text = "01"
+        f.Show()
+        Application.DoEvents()
+        Dim radios = Find(Of RadioButton)(f.Panel2)
+        Check(radios.Count >= 8, "chapter 1 shows its questions, got " & radios.Count & " options")
+        radios(0).Select()
+        radios(0).PerformClick()
+        f.Button2.PerformClick()
+        Application.DoEvents()
+        Check(f.Label1.Text.Contains("您做了：1 道题"), f.Label1.Text)
+        Dim mark = f.DataGridView1.Rows(0).Cells(4).Value
+        Check(mark = "√" Or mark = "×", "first row marked, got '" & mark & "'")
+        f.Close()
+    End Sub
+End Module
