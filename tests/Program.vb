@@ -6,6 +6,7 @@ Module Program
     Private passed, failed As Integer
 
     Function Main() As Integer
+        Run("main window starts a new user on trial", AddressOf NewUserIsTrial)
         Run("written exam chapter 1: answer, then the score view marks it", AddressOf WrittenChapterMarksAnswer)
         Console.WriteLine(passed & " passed, " & failed & " failed")
         Return If(failed = 0, 0, 1)
@@ -34,6 +35,20 @@ Module Program
         Next
         Return found
     End Function
+
+    ' The start-up tick reads dgqk; with no order there, the licence check does not pass.
+    Private Sub NewUserIsTrial()
+        Dim f = MyProject.Forms.MainForm
+        f.Show()
+        Dim until = DateTime.Now.AddSeconds(5)
+        Do While f.Timer1.Enabled Or f.Label35.Text = "" And DateTime.Now < until
+            Application.DoEvents()
+        Loop
+        Application.DoEvents()
+        Check(f.Label35.Text <> f.Label34.Text, "licence check passed")
+        Check(f.Label2.Text = "用户名称：试用用户", f.Label2.Text)
+        f.Hide()
+    End Sub
 
     ' As MainForm.2 opens chapter 1 of the written exam.
     Private Sub WrittenChapterMarksAnswer()
