@@ -7,7 +7,7 @@ if ! command -v mono >/dev/null || ! command -v Xvfb >/dev/null || ! command -v 
   apt-get update -q
   apt-get install -y -q mono-complete xvfb sqlite3 mariadb-server odbc-mariadb unixodbc >/dev/null
 fi
-bash stubs/mariadb/start.sh
+[ -f stubs/mariadb/start.sh ] && bash stubs/mariadb/start.sh
 dotnet build tests/ExamClient.Tests.vbproj -nologo -v q
 pgrep -x Xvfb >/dev/null || (Xvfb :99 -screen 0 1024x768x24 >/dev/null 2>&1 &)
 sleep 1

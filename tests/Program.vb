@@ -9,7 +9,9 @@ Module Program
         Run("main window starts a new user on trial", AddressOf NewUserIsTrial)
         Run("written exam chapter 1: answer, then the score view marks it", AddressOf WrittenChapterMarksAnswer)
         Console.WriteLine(passed & " passed, " & failed & " failed")
-        Return If(failed = 0, 0, 1)
+        ' Ends at once: Mono's finalizers would dispose the forms' controls off the UI thread.
+        Environment.Exit(If(failed = 0, 0, 1))
+        Return 0
     End Function
 
     Private Sub Run(ByVal name As String, ByVal test As Action)
