@@ -14,7 +14,7 @@ Module Program
         Return 0
     End Function
 
-    Private Sub Run(ByVal name As String, ByVal test As Action)
+    Friend Sub Run(ByVal name As String, ByVal test As Action)
         Try
             test()
             passed += 1
@@ -25,17 +25,40 @@ Module Program
         End Try
     End Sub
 
-    Private Sub Check(ByVal ok As Boolean, ByVal what As String)
+    Friend Sub Check(ByVal ok As Boolean, ByVal what As String)
         If Not ok Then Throw New Exception(what)
     End Sub
 
-    Private Function Find(Of T As Control)(ByVal parent As Control) As List(Of T)
+    Friend Function Find(Of T As Control)(ByVal parent As Control) As List(Of T)
         Dim found As New List(Of T)
         For Each c As Control In parent.Controls
             If TypeOf c Is T Then found.Add(DirectCast(c, T))
             found.AddRange(Find(Of T)(c))
         Next
         Return found
+    End Function
+
+    ' Runs the action, answering each message box it opens with the reply; returns their texts.
+    Friend Function Answering(ByVal action As Action, Optional ByVal reply As DialogResult = DialogResult.OK) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each box As Form In Application.OpenForms
+                                   If box.GetType().Name = "MessageBoxForm" And box.Visible Then
+                                       texts.Add(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                                       box.DialogResult = reply
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+            Application.DoEvents()
+        Finally
+            t.Stop()
+        End Try
+        Return texts
     End Function
 
     ' The start-up tick reads dgqk; with no order there, the licence check does not pass.
