@@ -41,6 +41,7 @@ Public Class ExamForm
         ' Starting time is 129 minutes with a seconds field of 60, so the first tick shows 129:59.
         Label3.Text = "129"
         Label5.Text = "60"
+        ksmn.Show()
     End Sub
 
     Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
