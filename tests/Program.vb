@@ -8,6 +8,7 @@ Module Program
     Function Main() As Integer
         Run("main window starts a new user on trial", AddressOf NewUserIsTrial)
         Run("written exam chapter 1: answer, then the score view marks it", AddressOf WrittenChapterMarksAnswer)
+        MockExamTests.RunAll()
         Console.WriteLine(passed & " passed, " & failed & " failed")
         ' Ends at once: Mono's finalizers would dispose the forms' controls off the UI thread.
         Environment.Exit(If(failed = 0, 0, 1))
