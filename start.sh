@@ -7,4 +7,4 @@ dotnet build src/ExamClient.vbproj -nologo -v q
 pgrep -x Xvfb >/dev/null || (Xvfb :99 -screen 0 1024x768x24 >/dev/null 2>&1 &)
 sleep 1
 cd src/bin/Debug/net48
-DISPLAY=:99 MONO_IOMAP=all exec mono ExamClient.exe
+PATH="$PWD/Viewer:$PATH" DISPLAY=:99 MONO_IOMAP=all exec mono ExamClient.exe

@@ -170,7 +170,7 @@ Partial Public Class MainForm
                                     End Using
 
                                     Label39.Text = Trim(TextBox4.Text)
-                                    Label2.Text = "用户：" & Trim(TextBox4.Text)
+                                    Label2.Text = "用户名称：" & Trim(TextBox4.Text)
                                     TextBox3.Enabled = False
                                     TextBox4.Enabled = False
                                     TextBox5.Enabled = False

@@ -8,10 +8,11 @@ Module Program
     Function Main() As Integer
         Run("main window starts a new user on trial", AddressOf NewUserIsTrial)
         Run("written exam chapter 1: answer, then the score view marks it", AddressOf WrittenChapterMarksAnswer)
+        ServerTests.RunAll()
         MockExamTests.RunAll()
         Console.WriteLine(passed & " passed, " & failed & " failed")
-        ' Ends at once: Mono's finalizers would dispose the forms' controls off the UI thread.
-        Environment.Exit(If(failed = 0, 0, 1))
+        ' Ends at once, before Mono's finalizers dispose the forms' controls off the UI thread.
+        Mono.Unix.Native.Syscall._exit(If(failed = 0, 0, 1))
         Return 0
     End Function
 

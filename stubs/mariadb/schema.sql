@@ -19,18 +19,21 @@ CREATE TABLE ydxxwz.dgqk (
   授权数量 INT NOT NULL DEFAULT 1, 审核日期 VARCHAR(50) NOT NULL DEFAULT '', 申请更新 VARCHAR(10) NOT NULL DEFAULT '否',
   KEY (学员ID), KEY (用户名称)
 ) DEFAULT CHARSET=utf8mb4;
-CREATE TABLE braratix.dgqk LIKE ydxxwz.dgqk;
-CREATE TABLE examdb.dgqk   LIKE ydxxwz.dgqk;
+-- One order list on every server name: the panel stores through ydxxwz and reads back, requests
+-- updates and deletes through braratix/examdb, so those two are views of the same rows.
+CREATE VIEW braratix.dgqk AS SELECT * FROM ydxxwz.dgqk;
+CREATE VIEW examdb.dgqk   AS SELECT * FROM ydxxwz.dgqk;
 
--- Update check (MainForm.2.vb): reads 当前版本 and 更新项 by name, copies them into the local BST.mdb.
+-- Update check (MainForm.2.vb): reads 当前版本 and 更新项 by name, copies them into the local BST.mdb
+-- (服务器版本), which ships 2015.01 for 主程序 and 题库: the newer 题库 here makes the check report an update.
 CREATE TABLE ydxxwz.update_rj (
   ID INT NOT NULL PRIMARY KEY, 订购内容 VARCHAR(100) NOT NULL, 更新项 VARCHAR(100) NOT NULL,
   当前版本 VARCHAR(50) NOT NULL, 更新说明 VARCHAR(255) NOT NULL DEFAULT ''
 ) DEFAULT CHARSET=utf8mb4;
 INSERT INTO ydxxwz.update_rj VALUES
-  (1,'二级VFP课堂及模拟','主程序','1.0.0','stub'),
-  (2,'二级VFP课堂及模拟','题库','1.0.0','stub'),
-  (3,'二级VFP课堂及模拟','课堂','1.0.0','stub');
+  (1,'二级VFP课堂及模拟','主程序','2015.01','stub'),
+  (2,'二级VFP课堂及模拟','题库','2015.02','stub'),
+  (3,'二级VFP课堂及模拟','课堂','2015.01','stub');
 
 -- Promotion text (MainForm.4.vb): reads 促销信息 by name, shown if longer than 2 chars.
 CREATE TABLE ydxxwz.djkm (
