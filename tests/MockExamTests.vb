@@ -5,6 +5,7 @@ Imports ExamClient.My
 Module MockExamTests
     Friend Sub RunAll()
         Program.Run("mock exam 3 is refused before registration", AddressOf ThirdExamIsRefused)
+        Program.Run("mock exam 1: start, answer, submit, score and worked answers shown", AddressOf FirstExamIsGraded)
         Program.Run("mock exam: time running out returns to the main window", AddressOf TimeRunsOut)
     End Sub
 
@@ -21,10 +22,43 @@ Module MockExamTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
+    ' Under Xvfb no window manager gives the countdown bar the focus; this does, as Windows would.
+    Private Sub Activate(ByVal f As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {EventArgs.Empty})
+    End Sub
+
     Private Sub ThirdExamIsRefused()
         Dim texts = Program.Answering(Sub() PickExam(2))
         Program.Check(texts.Count = 1 AndAlso texts(0) = "注册前可以试用前2套题!", String.Join("|", texts))
         Program.Check(Not MyProject.Forms.ExamMenuForm.Visible, "exam menu opened")
+    End Sub
+
+    Private Sub FirstExamIsGraded()
+        PickExam(0)
+        Dim menu = MyProject.Forms.ExamMenuForm
+        Program.Check(menu.Visible And menu.Label5.Text = "276688880001", menu.Label5.Text)
+        menu.Button1.PerformClick()
+        Dim exam = MyProject.Forms.ExamForm
+        Activate(exam)
+        Dim window = MyProject.Forms.ksmn
+        Program.Check(exam.Visible And window.Visible, "exam bar and window not shown")
+        Dim folder = Mid(window.LinkLabel1.Text, 6)
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do Until IO.Directory.Exists(folder) Or DateTime.Now > until
+            Application.DoEvents()
+        Loop
+        Program.Check(IO.Directory.Exists(folder), folder & " not extracted")
+        Dim questions = window.DataGridView2
+        Program.Check(questions.RowCount > 0, "no questions drawn")
+        questions.Rows(0).Cells(2).Value = "A"
+        Program.Answering(Sub() Click(exam.Label4), DialogResult.Yes)
+        window = MyProject.Forms.ksmn
+        Program.Check(window.Panel5.Visible, "results not shown")
+        Program.Check(window.Label60.Text.Contains("做了:1道题"), window.Label60.Text)
+        ' The grader's 60 hands-on points (the folder holds its files) count towards the total.
+        Program.Check(window.Label50.Text.StartsWith("总成绩：") And Val(Mid(window.Label50.Text, 5)) >= 60, window.Label50.Text)
+        Program.Check(window.RichTextBox9.Text <> "", "no worked answer")
+        window.Close()
     End Sub
 
     Private Sub TimeRunsOut()
@@ -32,7 +66,7 @@ Module MockExamTests
         Dim exam = MyProject.Forms.ExamForm
         exam.Show()
         exam.Label3.Text = "0"
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(exam, New Object() {EventArgs.Empty})
+        Activate(exam)
         Dim texts = Program.Answering(Sub()
                                           Dim until = DateTime.Now.AddSeconds(5)
                                           Do Until MyProject.Forms.MainForm.Visible Or DateTime.Now > until

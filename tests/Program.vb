@@ -10,6 +10,7 @@ Module Program
         Run("written exam chapter 1: answer, then the score view marks it", AddressOf WrittenChapterMarksAnswer)
         ServerTests.RunAll()
         MockExamTests.RunAll()
+        OutsideProgramTests.RunAll()
         Console.WriteLine(passed & " passed, " & failed & " failed")
         ' Ends at once, before Mono's finalizers dispose the forms' controls off the UI thread.
         Mono.Unix.Native.Syscall._exit(If(failed = 0, 0, 1))
@@ -38,6 +39,17 @@ Module Program
             found.AddRange(Find(Of T)(c))
         Next
         Return found
+    End Function
+
+    ' The main window shown, once its start-up check has ended.
+    Friend Function MainWindow() As MainForm
+        Dim f = MyProject.Forms.MainForm
+        f.Show()
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do While (f.Timer1.Enabled Or Not f.Enabled) And DateTime.Now < until
+            Application.DoEvents()
+        Loop
+        Return f
     End Function
 
     ' Runs the action, answering each message box it opens with the reply; returns their texts.

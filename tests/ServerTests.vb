@@ -39,12 +39,7 @@ Module ServerTests
             Call New OleDbCommand("delete from dgqk", cn).ExecuteNonQuery()
         End Using
         MyProject.Forms.MainForm = Nothing
-        Dim f = MyProject.Forms.MainForm
-        f.Show()
-        Dim until = DateTime.Now.AddSeconds(10)
-        Do While (f.Timer1.Enabled Or Not f.Enabled) And DateTime.Now < until
-            Application.DoEvents()
-        Loop
+        Dim f = Program.MainWindow()
         ClickLink(f.LinkLabel3)
         f.RadioButton2.PerformClick()
         f.TextBox4.Text = name : f.TextBox6.Text = "pw1" : f.TextBox5.Text = "pw1"

@@ -7,6 +7,8 @@ Module Programs
     Function Main(ByVal args As String()) As Integer
         Dim self = Local(Environment.GetCommandLineArgs()(0))
         Here = Path.GetDirectoryName(Path.GetFullPath(self))
+        ' Started by a Windows path, Mono looks for SharpCompress in the folder above; it lies here.
+        AddHandler AppDomain.CurrentDomain.AssemblyResolve, Function(sender, e) Reflection.Assembly.LoadFrom(Path.Combine(Here, New Reflection.AssemblyName(e.Name).Name & ".dll"))
         Select Case UCase(Path.GetFileNameWithoutExtension(self))
             Case "RAR" : Return Rar.Run(args)
             Case "VFP6" : Return Vfp6.Run()
