@@ -5,7 +5,8 @@ Imports ExamClient.My
 Module OutsideProgramTests
     Friend Sub RunAll()
         Program.Run("lesson 1: archive extracted for the player, closing the main window deletes it", AddressOf LessonOpens)
-        Program.Run("hands-on chapter 3: first question in its practice folder, graded, folder deleted on close", AddressOf HandsOnGraded)
+        Program.Run("help file and web links open in the viewer without a message", AddressOf HelpAndLinks)
+        Program.Run("hands-on chapter 3: first question in its practice folder, opened in VFP, graded, folder deleted on close", AddressOf HandsOnGraded)
     End Sub
 
     Private Sub LessonOpens()
@@ -34,9 +35,21 @@ Module OutsideProgramTests
         Do Until IO.Directory.Exists("C:\VFPLX\SZ001") Or DateTime.Now > until
             Application.DoEvents()
         Loop
+        ServerTests.ClickLink(practice.LinkLabel1)
+        practice.上机ToolStripMenuItem.PerformClick()
         Dim said = Program.Answering(Sub() practice.Button6.PerformClick())
         Program.Check(said.Count = 1 AndAlso said(0).Contains("学生.txt") And said(0).Contains("得分：100 分"), String.Join(" | ", said))
         practice.Close()
         Program.Check(Not IO.Directory.Exists("C:\VFPLX") And f.Visible, "C:\VFPLX left after closing")
+    End Sub
+    Private Sub HelpAndLinks()
+        Dim f = Program.MainWindow()
+        Dim said = Program.Answering(Sub()
+                                         f.ToolStripButton5.PerformClick()
+                                         f.Button1.PerformClick()
+                                         ServerTests.ClickLink(f.LinkLabel2)
+                                         ServerTests.ClickLink(f.LinkLabel4)
+                                     End Sub)
+        Program.Check(said.Count = 0, String.Join(" | ", said))
     End Sub
 End Module

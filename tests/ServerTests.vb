@@ -26,7 +26,7 @@ Module ServerTests
         End Using
     End Function
 
-    Private Sub ClickLink(ByVal link As LinkLabel)
+    Friend Sub ClickLink(ByVal link As LinkLabel)
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
         Application.DoEvents()
     End Sub
