@@ -6,6 +6,7 @@ Module MockExamTests
     Friend Sub RunAll()
         Program.Run("mock exam 3 is refused before registration", AddressOf ThirdExamIsRefused)
         Program.Run("mock exam 1: start, answer, submit, score and worked answers shown", AddressOf FirstExamIsGraded)
+        Program.Run("mock exam 1 again: resume panel, redraw extracts the folder afresh, the bar shows the window", AddressOf SecondStartRedraws)
         Program.Run("mock exam: time running out returns to the main window", AddressOf TimeRunsOut)
     End Sub
 
@@ -58,6 +59,29 @@ Module MockExamTests
         ' The grader's 60 hands-on points (the folder holds its files) count towards the total.
         Program.Check(window.Label50.Text.StartsWith("总成绩：") And Val(Mid(window.Label50.Text, 5)) >= 60, window.Label50.Text)
         Program.Check(window.RichTextBox9.Text <> "", "no worked answer")
+        window.Close()
+    End Sub
+
+    ' The graded exam left its folder: the menu offers to resume or redraw, and the bar's Label1
+    ' hides and shows the exam window.
+    Private Sub SecondStartRedraws()
+        PickExam(0)
+        Dim menu = MyProject.Forms.ExamMenuForm
+        menu.Button1.PerformClick()
+        Program.Check(menu.GroupBox1.Visible, "resume panel not shown")
+        ServerTests.ClickLink(menu.LinkLabel1)
+        Dim exam = MyProject.Forms.ExamForm
+        Activate(exam)
+        Program.Check(exam.Visible, "exam bar not shown again")
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do Until Dir("C:\WEXAM\27660001\客户.txt") <> "" Or DateTime.Now > until
+            Application.DoEvents()
+        Loop
+        Program.Check(Dir("C:\WEXAM\27660001\客户.txt") <> "" And Dir("C:\WEXAM\27660001\pfxx.txt") = "", "folder not extracted afresh")
+        Click(exam.Label1)
+        Click(exam.Label1)
+        Dim window = MyProject.Forms.ksmn
+        Program.Check(window.Visible And window.DataGridView2.RowCount > 0 And exam.Label1.Text = "隐藏窗口", "exam window not shown")
         window.Close()
     End Sub
 
