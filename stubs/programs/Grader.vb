@@ -18,7 +18,8 @@ Module Grader
         If exam Then
             Using db As New SqliteConnection("Data Source=" & Path.Combine(Here, "BST.mdb"))
                 db.Open()
-                Using cmd As New SqliteCommand("Update 考试评分结果信息 Set 考生得分=" & passed & "*(Case ID When 3 Then 24 Else 18 End) Where ID Between 2 And 4", db)
+                Using cmd As New SqliteCommand("Update 考试评分结果信息 Set 考生得分=@passed*(Case ID When 3 Then 24 Else 18 End) Where ID Between 2 And 4", db)
+                    cmd.Parameters.AddWithValue("@passed", passed)
                     cmd.ExecuteNonQuery()
                 End Using
             End Using
