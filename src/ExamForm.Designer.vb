@@ -139,6 +139,8 @@ Partial Class ExamForm
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.Text = "ExamForm"
+        ' ksmn, shown by Load, takes the activation under Mono: the bar resyncs when it is shown.
+        AddHandler Me.Shown, AddressOf ExamForm_Activated
         Me.GroupBox1.ResumeLayout(False)
         Me.ResumeLayout(False)
 

@@ -8,6 +8,9 @@ Partial Class MainForm
 
     Public Sub New()
         InitializeComponent()
+        ' Mono keeps the child windows disabled when main_Load disables a form whose handle Show
+        ' is still creating; made here, the handle is there before Load.
+        CreateHandle()
     End Sub
 
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -80,6 +83,8 @@ Partial Class MainForm
         Me.ToolStripButton3.Text = "上机题"
         Me.ToolStripTextBox1.Text = "模拟考试"
         Me.ToolStripTextBox1.ReadOnly = True
+        ' Mono raises no item Click for a click in the hosted text box.
+        AddHandler Me.ToolStripTextBox1.TextBox.Click, Sub() Me.ToolStripTextBox1.PerformClick()
         Me.ToolStripButton4.Text = "视频课堂"
         Me.ToolStripButton5.Text = "帮助"
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton2, Me.ToolStripButton3, Me.ToolStripTextBox1, Me.ToolStripSeparator4, Me.ToolStripButton4, Me.ToolStripButton5})

@@ -13,7 +13,7 @@ Module MockExamTests
     Private Sub PickExam(ByVal index As Integer)
         Dim f = MyProject.Forms.MainForm
         f.Show()
-        f.ToolStripTextBox1.PerformClick()
+        Click(f.ToolStripTextBox1.TextBox)
         f.ListView1.Items(index).Selected = True
         f.Button3.PerformClick()
         Application.DoEvents()
@@ -21,11 +21,6 @@ Module MockExamTests
 
     Private Sub Click(ByVal c As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
-    ' Under Xvfb no window manager gives the countdown bar the focus; this does, as Windows would.
-    Private Sub Activate(ByVal f As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {EventArgs.Empty})
     End Sub
 
     Private Sub ThirdExamIsRefused()
@@ -40,7 +35,14 @@ Module MockExamTests
         Program.Check(menu.Visible And menu.Label5.Text = "276688880001", menu.Label5.Text)
         menu.Button1.PerformClick()
         Dim exam = MyProject.Forms.ExamForm
-        Activate(exam)
+        ' The bar counts down from 129:59; it does not end the exam on its first tick.
+        Dim ended = Program.Answering(Sub()
+                                          Dim tick = DateTime.Now.AddSeconds(2.5)
+                                          Do Until DateTime.Now > tick
+                                              Application.DoEvents()
+                                          Loop
+                                      End Sub)
+        Program.Check(ended.Count = 0 And exam.Label3.Text = "129" And Val(exam.Label5.Text) < 59, String.Join("|", ended) & " " & exam.Label3.Text & ":" & exam.Label5.Text)
         Dim window = MyProject.Forms.ksmn
         Program.Check(exam.Visible And window.Visible, "exam bar and window not shown")
         Dim folder = Mid(window.LinkLabel1.Text, 6)
@@ -71,7 +73,6 @@ Module MockExamTests
         Program.Check(menu.GroupBox1.Visible, "resume panel not shown")
         ServerTests.ClickLink(menu.LinkLabel1)
         Dim exam = MyProject.Forms.ExamForm
-        Activate(exam)
         Program.Check(exam.Visible, "exam bar not shown again")
         Dim until = DateTime.Now.AddSeconds(10)
         Do Until Dir("C:\WEXAM\27660001\客户.txt") <> "" Or DateTime.Now > until
@@ -87,10 +88,12 @@ Module MockExamTests
 
     Private Sub TimeRunsOut()
         MyProject.Forms.MainForm.Hide()
+        MyProject.Forms.ExamForm.Close()
         Dim exam = MyProject.Forms.ExamForm
         exam.Show()
-        exam.Label3.Text = "0"
-        Activate(exam)
+        ' The last tick of minute 1: the bar turns to 0 minutes, and the next tick ends the exam.
+        exam.Label3.Text = "1"
+        GetType(ExamForm).GetField("IIIIII", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(exam, 60)
         Dim texts = Program.Answering(Sub()
                                           Dim until = DateTime.Now.AddSeconds(5)
                                           Do Until MyProject.Forms.MainForm.Visible Or DateTime.Now > until
