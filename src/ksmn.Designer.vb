@@ -43,6 +43,7 @@ Partial Class ksmn
         Me.DataGridView1.Location = New System.Drawing.Point(3, 28)
         Me.DataGridView1.Size = New System.Drawing.Size(330, 500)
         Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.AllowUserToAddRows = False
         Me.Label50.Location = New System.Drawing.Point(600, 7)
         Me.Label50.Size = New System.Drawing.Size(200, 16)
         Me.Label56.Location = New System.Drawing.Point(340, 28)

@@ -28,6 +28,15 @@ Public Class ksmn
         End Using
     End Sub
 
+    ' Closing the results ends the exam: the menu and the countdown bar close and main is shown.
+    ' ExamForm's own ksmn.Close() before the results are laid out leaves them open.
+    Private Sub ksmn_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If Not Panel5.Visible Then Exit Sub
+        ExamMenuForm.Close()
+        ExamForm.Close()
+        MainForm.Show()
+    End Sub
+
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Shell("Explorer """ & Mid(LinkLabel1.Text, 6) & """", 1)
     End Sub

@@ -52,16 +52,21 @@ Module MockExamTests
         Loop
         Program.Check(IO.Directory.Exists(folder), folder & " not extracted")
         Dim questions = window.DataGridView2
-        Program.Check(questions.RowCount > 0, "no questions drawn")
+        Dim drawn = questions.RowCount
+        Program.Check(drawn > 0, "no questions drawn")
         questions.Rows(0).Cells(2).Value = "A"
         Program.Answering(Sub() Click(exam.Label4), DialogResult.Yes)
         window = MyProject.Forms.ksmn
         Program.Check(window.Panel5.Visible, "results not shown")
-        Program.Check(window.Label60.Text.Contains("做了:1道题"), window.Label60.Text)
+        Program.Check(window.Label60.Text.StartsWith("共:" & drawn & "题") And window.Label60.Text.Contains("做了:1道题"), window.Label60.Text)
         ' The grader's 60 hands-on points (the folder holds its files) count towards the total.
         Program.Check(window.Label50.Text.StartsWith("总成绩：") And Val(Mid(window.Label50.Text, 5)) >= 60, window.Label50.Text)
         Program.Check(window.RichTextBox9.Text <> "", "no worked answer")
+        ' Closing the results ends the exam and brings back the main window.
+        Program.Check(Not MyProject.Forms.MainForm.Visible, "main window shown during the exam")
         window.Close()
+        Application.DoEvents()
+        Program.Check(MyProject.Forms.MainForm.Visible And Not menu.Visible And Not exam.Visible, "main window not shown after the results")
     End Sub
 
     ' The graded exam left its folder: the menu offers to resume or redraw, and the bar's Label1
