@@ -11,6 +11,6 @@ fi
 dotnet build tests/ExamClient.Tests.vbproj -nologo -v q
 pgrep -x Xvfb >/dev/null || (Xvfb :99 -screen 0 1024x768x24 >/dev/null 2>&1 &)
 sleep 1
-cd tests/bin/Debug/net48
+cd "tests/bin/Exam Client/net48"
 rm -rf C:*  # the drive folders a previous run left
 PATH="$PWD/Viewer:$PATH" DISPLAY=:99 MONO_IOMAP=all mono ExamClient.Tests.exe

@@ -167,22 +167,23 @@ Public Class ChapterPracticeForm
                     ' Options are cut from 内容 by their markers: A runs from after "A、" up to "B、",
                     ' B up to "C、", C up to "D、", and D to the end. With the example above the
                     ' texts are "A）2", "B）3", "C）4" and "D）5". Without "A、" the buttons get no
-                    ' text and all stay at top 0.
+                    ' text and all stay at top 0; so does each option whose marker is missing, and
+                    ' the last option present runs to the end.
                     If InStr(ls_sjr1("内容"), "A、") > 0 Then
                         If i = 0 Then
                             LSRadiobutton1.Top = -1
-                            LSRadiobutton1.Text = "A）" & Mid(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "A、") + 2), 1, InStr(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "A、") + 2), "B、") - 1)
+                            LSRadiobutton1.Text = "A）" & Mid(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "A、") + 2), 1, InStr(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "A、") + 2) & "B、", "B、") - 1)
                         End If
-                        If i = 1 Then
+                        If i = 1 And InStr(ls_sjr1("内容"), "B、") > 0 Then
                             LSRadiobutton1.Top = 13
-                            LSRadiobutton1.Text = "B）" & Mid(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "B、") + 2), 1, InStr(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "B、") + 2), "C、") - 1)
+                            LSRadiobutton1.Text = "B）" & Mid(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "B、") + 2), 1, InStr(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "B、") + 2) & "C、", "C、") - 1)
                         End If
-                        If i = 2 Then
+                        If i = 2 And InStr(ls_sjr1("内容"), "C、") > 0 Then
                             LSRadiobutton1.Top = 27
-                            LSRadiobutton1.Text = "C）" & Mid(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "C、") + 2), 1, InStr(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "C、") + 2), "D、") - 1)
+                            LSRadiobutton1.Text = "C）" & Mid(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "C、") + 2), 1, InStr(Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "C、") + 2) & "D、", "D、") - 1)
 
                         End If
-                        If i = 3 Then
+                        If i = 3 And InStr(ls_sjr1("内容"), "D、") > 0 Then
                             LSRadiobutton1.Top = 42
                             LSRadiobutton1.Text = "D）" & Mid(ls_sjr1("内容"), InStr(ls_sjr1("内容"), "D、") + 2)
                         End If

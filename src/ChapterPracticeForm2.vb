@@ -591,7 +591,7 @@ Public Class ChapterPracticeForm2
         ' VFP6 starts in a normal, focused window (style 1). Shell does not wait for it, so the
         ' form stays usable while it runs; the VFP6 checks in the other handlers guard against
         ' this.
-        Shell(Application.StartupPath & "\Vfp98\VFP6.EXE", 1)
+        Shell("""" & Application.StartupPath & "\Vfp98\VFP6.EXE""", 1)
         Application.DoEvents()
     End Sub
 

@@ -50,10 +50,11 @@ Public Class ExamForm
             MsgBox("请关闭正在打开的VFP6后操作！", 48, "提示信息")
         Else
             ' If deleting the .wrf files fails, including when none match the pattern, control
-            ' jumps to L0 and the confirmation still appears.
+            ' jumps to L0 and the confirmation still appears; the handler covers the delete alone.
             On Error GoTo L0
             Kill(Application.StartupPath & "\SJJJ\*.wrf")
 L0:
+            On Error GoTo 0
             ' Style 32+4+256 is a question icon with Yes/No buttons and No as the default; a
             ' return of 6 means Yes.
             Dim zhix As Integer = MsgBox("您想结束考试吗？", 32 + 4 + 256, "提示信息")
@@ -75,9 +76,10 @@ L0:
                     zhix = MsgBox("您查看成绩信息吗？", 32 + 4 + 256, "提示信息")
                     If zhix = 6 Then
 
-                        ' ksmn is disabled and this bar hidden while the external grader runs.
+                        ' ksmn is disabled and this bar hidden and stopped while the external grader runs.
                         ksmn.Enabled = False
                         ksmn.Panel12.Visible = False
+                        Timer1.Enabled = False
                         Me.Hide()
                         System.Windows.Forms.Application.DoEvents()
                         ' Writes LinkLabel1's text from its sixth character onward to dat\yd.txt,
@@ -110,6 +112,7 @@ L0:
                         ksmn.StartPosition = FormStartPosition.CenterScreen
                         ksmn.Show()
                         Dim conn As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\dat\BST.mdb;Persist Security Info=False;Jet OLEDB:Database Password='<db-password>'")
+                        Using conn
                         conn.Open()
                         System.Windows.Forms.Application.DoEvents()
                         ' Columns come back in this order: 0 is 序号, 1 is 内容, 2 is 答案, 3 is 考生 (the
@@ -306,6 +309,7 @@ L0:
                                 conn3.Close()
                             End Using
                         End If
+                        End Using
                         ' ksmn is re-enabled only on this path; the branches that go back to main
                         ' close it instead.
                         ksmn.Enabled = True

@@ -80,7 +80,7 @@ Public Class ExamMenuForm
             ' ".rar"; the rar switches extract with stored paths (x, -r), overwrite without asking
             ' (-o+ -y), run in the background (-ibck), take the archive password from -p and write
             ' under c:\.
-            sststr = Application.StartupPath & "\Rar.exe x " & Application.StartupPath & "\dat\" & Microsoft.VisualBasic.Left(Label5.Text, 4) & Microsoft.VisualBasic.Right(Label5.Text, 4) & ".rar -p<ARCHIVE_PASSWORD> -r -o+ -ibck -y c:\"
+            sststr = """" & Application.StartupPath & "\Rar.exe"" x """ & Application.StartupPath & "\dat\" & Microsoft.VisualBasic.Left(Label5.Text, 4) & Microsoft.VisualBasic.Right(Label5.Text, 4) & ".rar"" -p<ARCHIVE_PASSWORD> -r -o+ -ibck -y c:\"
             ' Shell returns the started program's task ID at once without waiting, so extraction
             ' can still be running while the database work below proceeds.
             lngJjjhh = Shell(sststr, AppWinStyle.Hide)
@@ -124,7 +124,7 @@ Public Class ExamMenuForm
                 i = Int(Rnd(dr9("ID")) * dtCount + 1)
                 ' dd is a comma-prefixed list such as ",8,3" of indexes already taken; an index
                 ' found in it is skipped and does not count.
-                If InStr(dd, "," & Trim(Str(i))) = 0 Then
+                If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
                     ' I_J counts accepted indexes, not inserted rows, so an index with no matching
                     ' row still uses up one of the ten places.
                     I_J = I_J + 1
@@ -192,7 +192,7 @@ Public Class ExamMenuForm
                     For k = 1 To dtCount
                         ' With a chapter count of 12 and Rnd 0.5 this gives Int(6 + 1) = 7.
                         i = Int(Rnd() * dtCount + 1)
-                        If InStr(dd, "," & Trim(Str(i))) = 0 Then
+                        If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
                             I_J = I_J + 1
                             ' The chapter filter plus the drawn ID selects the rows to copy; zero
                             ' rows copies nothing, several rows are all copied.
@@ -240,7 +240,7 @@ Public Class ExamMenuForm
                     Randomize()
                     For k = 1 To dtCount
                         i = Int(Rnd() * dtCount + 1)
-                        If InStr(dd, "," & Trim(Str(i))) = 0 Then
+                        If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
                             I_J = I_J + 1
                             cmd = New OleDbCommand("Select * From vfp_xzt Where 章节='02_2' And ID=" & i, conn)
                             drr = cmd.ExecuteReader
@@ -289,7 +289,7 @@ Public Class ExamMenuForm
                     Randomize()
                     For k = 1 To dtCount
                         i = Int(Rnd() * dtCount + 1)
-                        If InStr(dd, "," & Trim(Str(i))) = 0 Then
+                        If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
                             I_J = I_J + 1
                             cmd = New OleDbCommand("Select * From vfp_xzt Where 章节='0" & Trim(Str(T)) & "' And ID=" & i, conn)
                             drr = cmd.ExecuteReader
@@ -392,7 +392,7 @@ Public Class ExamMenuForm
         Dim I_J As Integer
         Dim dd As String
         Dim dataread As OleDbDataReader
-        sststr1 = Application.StartupPath & "\Rar.exe x " & Application.StartupPath & "\dat\" & Microsoft.VisualBasic.Left(Label5.Text, 4) & Microsoft.VisualBasic.Right(Label5.Text, 4) & ".rar -p<ARCHIVE_PASSWORD> -r -o+ -ibck -y c:\"
+        sststr1 = """" & Application.StartupPath & "\Rar.exe"" x """ & Application.StartupPath & "\dat\" & Microsoft.VisualBasic.Left(Label5.Text, 4) & Microsoft.VisualBasic.Right(Label5.Text, 4) & ".rar"" -p<ARCHIVE_PASSWORD> -r -o+ -ibck -y c:\"
         ' Directory.Delete without recursion needs an empty folder; Kill above removes only files,
         ' so a leftover subfolder makes this throw and ends the handler before anything is
         ' extracted or drawn.
@@ -432,7 +432,7 @@ Public Class ExamMenuForm
             ' The same scaling as in the Confirm handler maps Rnd to an ID from 1 to the ggjc row
             ' count.
             i = Int(Rnd(dr7("ID")) * dtCount2 + 1)
-            If InStr(dd, "," & Trim(Str(i))) = 0 Then
+            If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
                 I_J = I_J + 1
                 cmd1 = New OleDbCommand("Select * From ggjc Where ID=" & i, conn)
                 drr = cmd1.ExecuteReader
@@ -486,7 +486,7 @@ Public Class ExamMenuForm
                 Randomize()
                 For k = 1 To dtCount2
                     i = Int(Rnd() * dtCount2 + 1)
-                    If InStr(dd, "," & Trim(Str(i))) = 0 Then
+                    If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
                         I_J = I_J + 1
                         cmd = New OleDbCommand("Select * From vfp_xzt Where 章节='02_1' AND ID=" & i, conn)
                         drr = cmd.ExecuteReader
@@ -531,7 +531,7 @@ Public Class ExamMenuForm
                 Randomize()
                 For k = 1 To dtCount2
                     i = Int(Rnd() * dtCount2 + 1)
-                    If InStr(dd, "," & Trim(Str(i))) = 0 Then
+                    If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
                         I_J = I_J + 1
                         ' The second sub-chapter gets a fresh count and dd, and its quota below is
                         ' two.
@@ -578,7 +578,7 @@ Public Class ExamMenuForm
                 Randomize()
                 For k = 1 To dtCount2
                     i = Int(Rnd() * dtCount2 + 1)
-                    If InStr(dd, "," & Trim(Str(i))) = 0 Then
+                    If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
                         I_J = I_J + 1
                         ' The drawn index is matched against the chapter's own IDs, which this
                         ' scheme expects to be numbered from 1.

@@ -41,10 +41,9 @@ Partial Public Class MainForm
                 GroupBox3.Top = 100
                 GroupBox3.Visible = True
                 My.Application.DoEvents()
-                rarCommand = Application.StartupPath + "\Rar.exe x " + Application.StartupPath + "\dat\" + Mid(Label36.Text, 1, 4) + ".rar -pYOUR_LESSON_ARCHIVE_PASSWORD -r -o+ -ibck -y c:\"
-                processId = Shell(rarCommand, AppWinStyle.Hide, False, -1)
-                Threading.Thread.Sleep(5000)
-                Shell(Application.StartupPath + "\WebEx\atauthor.exe C:\VFPKT\KT.WRF", AppWinStyle.NormalNoFocus, False, -1)
+                rarCommand = """" + Application.StartupPath + "\Rar.exe"" x """ + Application.StartupPath + "\dat\" + Mid(Label36.Text, 1, 4) + ".rar"" -pYOUR_LESSON_ARCHIVE_PASSWORD -r -o+ -ibck -y c:\"
+                processId = Shell(rarCommand, AppWinStyle.Hide, True, -1)
+                Shell("""" + Application.StartupPath + "\WebEx\atauthor.exe"" C:\VFPKT\KT.WRF", AppWinStyle.NormalNoFocus, False, -1)
                 Me.Enabled = True
                 GroupBox3.Visible = False
             End If
@@ -66,7 +65,7 @@ Partial Public Class MainForm
                     MsgBox("注册前可以试用〖" + ListView1.Items.Item(0).Text + "〗试题!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "提示信息")
                 Else
                     ChapterPracticeForm.Label301.Text = "vfp_xzt"
-                    ChapterPracticeForm.Label302.Text = Mid("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
+                    ChapterPracticeForm.Label302.Text = Microsoft.VisualBasic.Right("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
                     ChapterPracticeForm.Text = "二级VFP 第" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))) + "章笔试"
                     Me.Hide()
                     ChapterPracticeForm.Show()
@@ -100,7 +99,7 @@ Partial Public Class MainForm
                     If Trim(Me.ListView1.SelectedItems(0).Text) = "综合上机题" Then
                         ChapterPracticeForm2.Label303.Text = "VFPZH"
                     End If
-                    rarCommand1 = Application.StartupPath + "\Rar.exe x " + Application.StartupPath + "\zjsj\" + ChapterPracticeForm2.Label303.Text + ".rar -pYOUR_EXERCISE_ARCHIVE_PASSWORD -r -o+ -ibck -y c:\"
+                    rarCommand1 = """" + Application.StartupPath + "\Rar.exe"" x """ + Application.StartupPath + "\zjsj\" + ChapterPracticeForm2.Label303.Text + ".rar"" -pYOUR_EXERCISE_ARCHIVE_PASSWORD -r -o+ -ibck -y c:\"
                     processId1 = Shell(rarCommand1, AppWinStyle.Hide, False, -1)
                     If Trim(Me.ListView1.SelectedItems(0).Text) = "VFP程序设计基础" Then
                         ChapterPracticeForm2.Label302.Text = "VFP程序设计基础"
@@ -109,7 +108,7 @@ Partial Public Class MainForm
                         ChapterPracticeForm2.Label302.Text = "综合上机题"
                         ChapterPracticeForm2.Text = "二级VFP 综合操作 上机练习"
                     Else
-                        ChapterPracticeForm2.Label302.Text = Mid("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
+                        ChapterPracticeForm2.Label302.Text = Microsoft.VisualBasic.Right("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
                         ChapterPracticeForm2.Text = "二级VFP 第" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))) + "章上机练习"
                     End If
                     Me.Hide()
@@ -139,7 +138,7 @@ Partial Public Class MainForm
                 MsgBox("注册前可以试用〖" + ListView1.Items.Item(0).Text + "〗试题!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "提示信息")
             Else
                 ChapterPracticeForm.Label301.Text = "vfp_xzt"
-                ChapterPracticeForm.Label302.Text = Mid("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
+                ChapterPracticeForm.Label302.Text = Microsoft.VisualBasic.Right("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
                 ChapterPracticeForm.Text = "二级VFP 第" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))) + "章笔试"
                 Me.Hide()
                 ChapterPracticeForm.Show()
@@ -173,7 +172,7 @@ Partial Public Class MainForm
                 If Trim(Me.ListView1.SelectedItems(0).Text) = "综合上机题" Then
                     ChapterPracticeForm2.Label303.Text = "VFPZH"
                 End If
-                rarCommand = Application.StartupPath + "\Rar.exe x " + Application.StartupPath + "\zjsj\" + ChapterPracticeForm2.Label303.Text + ".rar -pYOUR_EXERCISE_ARCHIVE_PASSWORD -r -o+ -ibck -y c:\"
+                rarCommand = """" + Application.StartupPath + "\Rar.exe"" x """ + Application.StartupPath + "\zjsj\" + ChapterPracticeForm2.Label303.Text + ".rar"" -pYOUR_EXERCISE_ARCHIVE_PASSWORD -r -o+ -ibck -y c:\"
                 processId = Shell(rarCommand, AppWinStyle.Hide, False, -1)
                 If Trim(Me.ListView1.SelectedItems(0).Text) = "VFP程序设计基础" Then
                     ChapterPracticeForm2.Label302.Text = "VFP程序设计基础"
@@ -182,7 +181,7 @@ Partial Public Class MainForm
                     ChapterPracticeForm2.Label302.Text = "综合上机题"
                     ChapterPracticeForm2.Text = "二级VFP 综合操作 上机练习"
                 Else
-                    ChapterPracticeForm2.Label302.Text = Mid("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
+                    ChapterPracticeForm2.Label302.Text = Microsoft.VisualBasic.Right("00" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))), 2)
                     ChapterPracticeForm2.Text = "二级VFP 第" + Trim(Str(Val(Mid(Me.ListView1.SelectedItems(0).Text, 2)))) + "章上机练习"
                 End If
                 Me.Hide()
@@ -193,7 +192,7 @@ Partial Public Class MainForm
 
     '版本更新检测
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Dim connString As String = "Driver={MySQL ODBC 5.1 Driver};Server=update-server.example;database=ydxxwz;uid=root;pwd=YOUR_DB_PASSWORD"
+        Dim connString As String = System.Configuration.ConfigurationManager.ConnectionStrings("update").ConnectionString
         Dim sqlstr As String
         Dim sqlstr1 As String
         Dim myCmd As OleDbCommand

@@ -213,13 +213,12 @@ L0:
         GroupBox3.Left = 120 : GroupBox3.Top = 100
         GroupBox3.Visible = True
         My.Application.DoEvents()
-        a = Application.StartupPath & _
-                   "\Rar.exe x " & Application.StartupPath & "\dat\" & _
-                   Mid(Label36.Text, 1, 4) & ".rar -pRAR_PASSWORD_PLACEHOLDER -r -o+ -ibck -y c:\"
-        aInt = Shell(a, vbHide, False, -1) '' -1 infinite = True
-        ''不会卡住，可以打开多层窗口
-        Thread.Sleep(5000)
-        Shell(Application.StartupPath & "\WebEx\atauthor.exe C:\VFPKT\KT.WRF", vbNormalNoFocus, False, -1)
+        a = """" & Application.StartupPath & _
+                   "\Rar.exe"" x """ & Application.StartupPath & "\dat\" & _
+                   Mid(Label36.Text, 1, 4) & ".rar"" -pRAR_PASSWORD_PLACEHOLDER -r -o+ -ibck -y c:\"
+        aInt = Shell(a, vbHide, True, -1) '' -1 infinite = True
+        ''等待解压完成后打开课堂
+        Shell("""" & Application.StartupPath & "\WebEx\atauthor.exe"" C:\VFPKT\KT.WRF", vbNormalNoFocus, False, -1)
         ''显示为可用窗口
         Me.Enabled = True
         GroupBox3.Visible = False

@@ -55,6 +55,22 @@ Module MockExamTests
         Dim drawn = questions.RowCount
         Program.Check(drawn > 0, "no questions drawn")
         questions.Rows(0).Cells(2).Value = "A"
+        ' With a lesson file to delete, a grader that cannot be started fails the submission
+        ' once, without asking again.
+        IO.Directory.CreateDirectory(Windows.Forms.Application.StartupPath & "\SJJJ")
+        IO.File.WriteAllText(Windows.Forms.Application.StartupPath & "\SJJJ\1.wrf", "")
+        Dim grader = Windows.Forms.Application.StartupPath & "\dat\YD_VFPPF.EXE"
+        IO.File.Move(grader, grader & ".off")
+        Dim failed As Exception = Nothing
+        Dim asked = Program.Answering(Sub()
+                                          Try
+                                              Click(exam.Label4)
+                                          Catch ex As Exception
+                                              failed = ex
+                                          End Try
+                                      End Sub, DialogResult.Yes)
+        IO.File.Move(grader & ".off", grader)
+        Program.Check(failed IsNot Nothing And asked.Count = 2, String.Join("|", asked))
         Program.Answering(Sub() Click(exam.Label4), DialogResult.Yes)
         window = MyProject.Forms.ksmn
         Program.Check(window.Panel5.Visible, "results not shown")
@@ -62,6 +78,7 @@ Module MockExamTests
         ' The grader's 60 hands-on points (the folder holds its files) count towards the total.
         Program.Check(window.Label50.Text.StartsWith("总成绩：") And Val(Mid(window.Label50.Text, 5)) >= 60, window.Label50.Text)
         Program.Check(window.RichTextBox9.Text <> "", "no worked answer")
+        Program.Check(Not exam.Timer1.Enabled, "countdown still running behind the results")
         ' Closing the results ends the exam and brings back the main window.
         Program.Check(Not MyProject.Forms.MainForm.Visible, "main window shown during the exam")
         window.Close()

@@ -89,15 +89,24 @@ Module Program
         f.Hide()
     End Sub
 
-    ' As MainForm.2 opens chapter 1 of the written exam.
+    ' As MainForm.2 opens chapter 1 of the written exam, here with a last question of two options.
     Private Sub WrittenChapterMarksAnswer()
+        Dim bst As New OleDbConnection("Data Source=" & Windows.Forms.Application.StartupPath & "\dat\BST.mdb")
+        bst.Open()
+        Call New OleDbCommand("Insert Into vfp_xzt (ID, 编号, 章节, 内容, 答案, 模考, 试题分析) Values (999, 999, '01', '说法正确吗A、对B、错', 'A', '', '')", bst).ExecuteNonQuery()
         Dim f = MyProject.Forms.ChapterPracticeForm
         f.Label301.Text = "vfp_xzt"
         f.Label302.Text = "01"
-        f.Show()
+        Try
+            f.Show()
+        Finally
+            Call New OleDbCommand("Delete From vfp_xzt Where ID=999", bst).ExecuteNonQuery()
+            bst.Close()
+        End Try
         Application.DoEvents()
         Dim radios = Find(Of RadioButton)(f.Panel2)
         Check(radios.Count >= 8, "chapter 1 shows its questions, got " & radios.Count & " options")
+        Check(radios(radios.Count - 4).Text = "A）对" And radios(radios.Count - 3).Text = "B）错" And radios.Last().Text = "", "two options: " & String.Join("|", radios.Select(Function(r) r.Text)))
         radios(0).Select()
         radios(0).PerformClick()
         f.Button2.PerformClick()

@@ -115,6 +115,9 @@ Module ServerTests
             Dim f = Modified("新用户戊", "北京")
             ClickLink(f.LinkLabel1)
             Program.Check(f.Label5.Text.StartsWith("有新版本发布") And f.Button5.Visible, f.Label5.Text)
+            ' The server's account comes from the program's settings, not from its binary.
+            Dim latin = Text.Encoding.GetEncoding(28591)
+            Program.Check(Not latin.GetString(IO.File.ReadAllBytes(GetType(MainForm).Assembly.Location)).Contains(latin.GetString(Text.Encoding.Unicode.GetBytes("update-server.example"))), "server account in the binary")
         Finally
             Sql("delete from dgqk where 用户名称=?", "新用户戊")
         End Try
