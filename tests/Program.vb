@@ -89,7 +89,7 @@ Module Program
         f.Hide()
     End Sub
 
-    ' As MainForm.2 opens chapter 1 of the written exam, here with a last question of two options.
+    ' As MainForm.StudyAndUpdate opens chapter 1 of the written exam, here with a last question of two options.
     Private Sub WrittenChapterMarksAnswer()
         Dim bst As New OleDbConnection("Data Source=" & Windows.Forms.Application.StartupPath & "\dat\BST.mdb")
         bst.Open()

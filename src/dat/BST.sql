@@ -83,7 +83,7 @@ INSERT INTO 考试评分结果信息 (ID, 试题类型, 考生得分) VALUES
   (3, '简单应用题', 0),
   (4, '综合应用题', 0);
 
--- Version check (MainForm.2): current and server versions equal, so no update is pending.
+-- Version check (MainForm.StudyAndUpdate): current and server versions equal, so no update is pending.
 CREATE TABLE update_rj (
   ID INTEGER,
   订购内容 TEXT,

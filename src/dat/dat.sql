@@ -1,6 +1,6 @@
 -- dat.mdb: local user record, lesson setting, hands-on chapter questions, mock-exam worked answers.
 
--- Local registration record (MainForm.3/4/5/6). Empty: the program starts as a trial user.
+-- Local registration record (MainForm.Registration, MachineCode, RegisterAndLessons, AccountAndLessons). Empty: the program starts as a trial user.
 CREATE TABLE dgqk (
   学员ID INTEGER,
   用户名称 TEXT,
@@ -11,7 +11,7 @@ CREATE TABLE dgqk (
   当前状态 TEXT
 );
 
--- Lesson layout choice (MainForm.5/6): 课堂 1 or 2.
+-- Lesson layout choice (MainForm.RegisterAndLessons, AccountAndLessons): 课堂 1 or 2.
 CREATE TABLE 默认科目 (
   课堂 INTEGER
 );

@@ -1,5 +1,5 @@
 -- Stand-in for the vendor's MySQL licence/update servers (local test only, NOT the real data).
--- Tables/columns follow the ODBC SQL in src/MainForm.2-.6.vb. dgqk is left EMPTY on purpose:
+-- Tables/columns follow the ODBC SQL in the src/MainForm.*.vb parts. dgqk is left EMPTY on purpose:
 -- no row may make the registration/licence check (注册码 = machine code) pass.
 SET NAMES utf8mb4;
 DROP DATABASE IF EXISTS braratix; DROP DATABASE IF EXISTS examdb; DROP DATABASE IF EXISTS ydxxwz;
@@ -7,7 +7,7 @@ CREATE DATABASE braratix CHARACTER SET utf8mb4 COLLATE utf8mb4_unicode_ci;
 CREATE DATABASE examdb   CHARACTER SET utf8mb4 COLLATE utf8mb4_unicode_ci;
 CREATE DATABASE ydxxwz   CHARACTER SET utf8mb4 COLLATE utf8mb4_unicode_ci;
 
--- 21 columns, in the positional order of MainForm.5.vb "Insert Into dgqk Values(...)".
+-- 21 columns, in the positional order of MainForm.RegisterAndLessons.vb "Insert Into dgqk Values(...)".
 -- Names of cols 16,18-20 are not referenced anywhere (guessed). No PK: the code uses count(*)+1 as ID.
 CREATE TABLE ydxxwz.dgqk (
   学员ID INT NOT NULL, 用户名称 VARCHAR(50) NOT NULL DEFAULT '', 密码 VARCHAR(50) NOT NULL DEFAULT '',
@@ -24,7 +24,7 @@ CREATE TABLE ydxxwz.dgqk (
 CREATE VIEW braratix.dgqk AS SELECT * FROM ydxxwz.dgqk;
 CREATE VIEW examdb.dgqk   AS SELECT * FROM ydxxwz.dgqk;
 
--- Update check (MainForm.2.vb): reads 当前版本 and 更新项 by name, copies them into the local BST.mdb
+-- Update check (MainForm.StudyAndUpdate.vb): reads 当前版本 and 更新项 by name, copies them into the local BST.mdb
 -- (服务器版本), which ships 2015.01 for 主程序 and 题库: the newer 题库 here makes the check report an update.
 CREATE TABLE ydxxwz.update_rj (
   ID INT NOT NULL PRIMARY KEY, 订购内容 VARCHAR(100) NOT NULL, 更新项 VARCHAR(100) NOT NULL,
@@ -35,7 +35,7 @@ INSERT INTO ydxxwz.update_rj VALUES
   (2,'二级VFP课堂及模拟','题库','2015.02','stub'),
   (3,'二级VFP课堂及模拟','课堂','2015.01','stub');
 
--- Promotion text (MainForm.4.vb): reads 促销信息 by name, shown if longer than 2 chars.
+-- Promotion text (MainForm.MachineCode.vb): reads 促销信息 by name, shown if longer than 2 chars.
 CREATE TABLE ydxxwz.djkm (
   ID INT NOT NULL PRIMARY KEY, 科目类别 VARCHAR(50) NOT NULL, 科目名称 VARCHAR(100) NOT NULL,
   价格 DECIMAL(10,2) NOT NULL DEFAULT 0, 促销信息 VARCHAR(500) NOT NULL DEFAULT ''
