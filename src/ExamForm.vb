@@ -3,7 +3,7 @@
 ' in Label5, warns at five minutes and returns to main when time runs out. Label1 hides or shows
 ' the ksmn window. Label4 asks for confirmation, then either closes back to main or runs the
 ' external grader YD_VFPPF.EXE. It then marks the multiple-choice answers in BST.mdb, stores and
-' sums the section scores, and lays out the worked answers from dat.mdb on ksmn. CH1 and IIIIII
+' sums the section scores, and lays out the worked answers from dat.mdb on ksmn. minutesLeft and secondTicks
 ' hold the countdown state that the tick handler and the rest of the form share.
 Imports System.IO
 Imports System.Data.OleDb
@@ -16,17 +16,17 @@ Public Class ExamForm
     ''' Numeric copy of the minutes shown in Label3, read by the Select Case in Timer1_Tick. It is
     ''' refreshed on Activated and whenever the tick handler lowers the minutes.
     ''' </summary>
-    Dim CH1 As Integer
+    Dim minutesLeft As Integer
     ''' <summary>
     ''' Counts ticks within the current minute, running from 1 to 60. Load sets it to 1, and it is
     ''' reset to 1 when a new minute starts at 59 seconds.
     ''' </summary>
-    Dim IIIIII As Integer
+    Dim secondTicks As Integer
     Declare Function SetWindowPos Lib "user32" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
     Private Sub ExamForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Resyncs CH1 with the displayed minutes each time the bar gets focus, so the tick
+        ' Resyncs minutesLeft with the displayed minutes each time the bar gets focus, so the tick
         ' handler's case choice follows the label.
-        CH1 = Val(Label3.Text)
+        minutesLeft = Val(Label3.Text)
     End Sub
 
     Private Sub ExamForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -36,7 +36,7 @@ Public Class ExamForm
         Me.Height = 22
         ' Starts the tick counter at 1. With Label5 at 60, the first 59 ticks count the seconds
         ' down from 60 to 1.
-        IIIIII = 1
+        secondTicks = 1
         Timer1.Enabled = True
         ' Starting time is 129 minutes with a seconds field of 60, so the first tick shows 129:59.
         Label3.Text = "129"
@@ -47,7 +47,7 @@ Public Class ExamForm
     Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
         ' Submission is refused while a VFP6 process is running.
         If Process.GetProcessesByName("VFP6").Length > 0 Then
-            MsgBox("请关闭正在打开的VFP6后操作！", 48, "提示信息")
+            MsgBox("请关闭正在打开的VFP6后操作！", MsgBoxStyle.Exclamation, "提示信息")
         Else
             ' If deleting the .wrf files fails, including when none match the pattern, control
             ' jumps to L0 and the confirmation still appears; the handler covers the delete alone.
@@ -55,14 +55,13 @@ Public Class ExamForm
             Kill(Application.StartupPath & "\SJJJ\*.wrf")
 L0:
             On Error GoTo 0
-            ' Style 32+4+256 is a question icon with Yes/No buttons and No as the default; a
-            ' return of 6 means Yes.
-            Dim zhix As Integer = MsgBox("您想结束考试吗？", 32 + 4 + 256, "提示信息")
-            If zhix = 6 Then
+            ' No is the default button.
+            Dim zhix As Integer = MsgBox("您想结束考试吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "提示信息")
+            If zhix = MsgBoxResult.Yes Then
                 ' Takes the last two characters of the trimmed LinkLabel1 text as a number. Values
                 ' of 51 or more skip grading and go straight back to main.
                 If Val(Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(ksmn.LinkLabel1.Text), 2)) >= 51 Then
-                    ' Closes ksmn1, this bar and ksmn, pumping messages between steps, then shows
+                    ' Closes the menu, this bar and ksmn, pumping messages between steps, then shows
                     ' main.
                     ExamMenuForm.Close()
                     Me.Close()
@@ -73,8 +72,8 @@ L0:
                     MainForm.Show()
                     System.Windows.Forms.Application.DoEvents()
                 Else
-                    zhix = MsgBox("您查看成绩信息吗？", 32 + 4 + 256, "提示信息")
-                    If zhix = 6 Then
+                    zhix = MsgBox("您查看成绩信息吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "提示信息")
+                    If zhix = MsgBoxResult.Yes Then
 
                         ' ksmn is disabled and this bar hidden and stopped while the external grader runs.
                         ksmn.Enabled = False
@@ -85,15 +84,14 @@ L0:
                         ' Writes LinkLabel1's text from its sixth character onward to dat\yd.txt,
                         ' overwriting any earlier content. The same substring is later used as the
                         ' folder holding pfxx.txt.
-                        Dim KLXY1 As New StreamWriter(Application.StartupPath + "\dat\yd.txt", False)
+                        Dim sw As New StreamWriter(Application.StartupPath + "\dat\yd.txt", False)
                         System.Windows.Forms.Application.DoEvents()
-                        KLXY1.WriteLine(Microsoft.VisualBasic.Mid(ksmn.LinkLabel1.Text, 6))
+                        sw.WriteLine(Microsoft.VisualBasic.Mid(ksmn.LinkLabel1.Text, 6))
                         System.Windows.Forms.Application.DoEvents()
-                        KLXY1.Flush()
-                        KLXY1.Close()
-                        KLXY1 = Nothing
+                        sw.Flush()
+                        sw.Close()
+                        sw = Nothing
                         System.Windows.Forms.Application.DoEvents()
-                        Dim xtxx As String = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
                         Dim p As New System.Diagnostics.ProcessStartInfo
                         p.FileName = Application.StartupPath & "\dat\YD_VFPPF.EXE"
                         ' WaitForInputIdle and then WaitForExit block this handler until the
@@ -125,12 +123,12 @@ L0:
                         ksmn.DataGridView1.DataSource = ds.Tables("ls")
                         ksmn.DataGridView1.DefaultCellStyle.WrapMode = DataGridViewTriState.True
                         ksmn.DataGridView1.AutoResizeRows()
-                        Dim zhix1 = 0
-                        Dim zhix2 = 0
+                        Dim answered = 0
+                        Dim correct = 0
                         Dim xh = 0
                         ' Setting CurrentCell to Rows(0) fails if the ls table has no rows.
                         ksmn.DataGridView1.CurrentCell = ksmn.DataGridView1.Rows(0).Cells(0)
-                        ' zhix1 counts questions with a non-blank answer and zhix2 counts those
+                        ' answered counts questions with a non-blank answer and correct counts those
                         ' whose trimmed answer equals the trimmed key. Null or blank answers are
                         ' left unmarked and uncounted.
                         For xh = 0 To ksmn.DataGridView1.RowCount - 1
@@ -138,12 +136,12 @@ L0:
                             If ksmn.DataGridView1.Rows(xh).Cells(3).Value Is System.DBNull.Value Then
                             Else
                                 If Len(Microsoft.VisualBasic.Trim(ksmn.DataGridView1.Rows(xh).Cells(3).Value)) > 0 Then
-                                    zhix1 = zhix1 + 1
+                                    answered = answered + 1
                                     ' The comparison is an exact string match after trimming, so
                                     ' the answer "ab" does not match the key "AB".
                                     If Microsoft.VisualBasic.Trim(ksmn.DataGridView1.Rows(xh).Cells(2).Value) = Microsoft.VisualBasic.Trim(ksmn.DataGridView1.Rows(xh).Cells(3).Value) Then
                                         ksmn.DataGridView1.Rows(xh).Cells(4).Value = "√"
-                                        zhix2 = zhix2 + 1
+                                        correct = correct + 1
                                     Else
                                         ksmn.DataGridView1.Rows(xh).Cells(4).Value = "×"
                                     End If
@@ -153,14 +151,14 @@ L0:
                         System.Windows.Forms.Application.DoEvents()
                         conn.Close()
                         conn = Nothing
-                        ' zhix2 can never exceed zhix1, so this branch is the no-answers case. It
+                        ' correct can never exceed answered, so this branch is the no-answers case. It
                         ' prints counts only and avoids dividing by zero.
-                        If zhix2 = 0 And zhix1 = 0 Then
-                            ksmn.Label60.Text = "共:" & CStr(ksmn.DataGridView1.RowCount) & "题  做了:" & CStr(zhix1) & " 道题 做对的:" & CStr(zhix2) & "道题"
+                        If correct = 0 And answered = 0 Then
+                            ksmn.Label60.Text = "共:" & CStr(ksmn.DataGridView1.RowCount) & "题  做了:" & CStr(answered) & " 道题 做对的:" & CStr(correct) & "道题"
                         Else
                             ' For example, 40 rows with 30 answered and 24 correct gives
                             ' 正确率:80.00%, because 24 / 30 * 100 is formatted as 0.00.
-                            ksmn.Label60.Text = "共:" & CStr(ksmn.DataGridView1.RowCount) & "题  做了:" & CStr(zhix1) & "道题 做对的:" & CStr(zhix2) & "道题" & "  正确率:" & Format(zhix2 / zhix1 * 100, "0.00") & "%"
+                            ksmn.Label60.Text = "共:" & CStr(ksmn.DataGridView1.RowCount) & "题  做了:" & CStr(answered) & "道题 做对的:" & CStr(correct) & "道题" & "  正确率:" & Format(correct / answered * 100, "0.00") & "%"
                         End If
                         Dim conn1 As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\dat\BST.mdb;Persist Security Info=False;Jet OLEDB:Database Password='<db-password>'")
                         Using conn1
@@ -169,7 +167,7 @@ L0:
                             ' correct answers, one point each. The statement is run through
                             ' ExecuteReader, and the reader is closed at once.
                             Dim cmd1 As OleDbCommand = New OleDbCommand("Update 考试评分结果信息 Set 考生得分=? Where ID=1 And 试题类型='选择题'", conn1)
-                            cmd1.Parameters.AddWithValue("?", CInt(zhix2))
+                            cmd1.Parameters.AddWithValue("?", correct)
                             Dim dr1 As OleDbDataReader = cmd1.ExecuteReader
                             dr1.Close()
                             conn1.Close()
@@ -186,19 +184,19 @@ L0:
                                 conn2.Open()
                                 Dim cmd2 As OleDbCommand = New OleDbCommand("select * from 考试评分结果信息 order by ID ASC", conn2)
                                 Dim dr2 As OleDbDataReader = cmd2.ExecuteReader
-                                Dim zhixbj As Integer = 0
+                                Dim rowNo As Integer = 0
                                 ' Rows come back in ID order, and the first four 考生得分 values go to
                                 ' Label56 to Label59 in turn. Any further rows are read but not
                                 ' shown.
                                 Do While (dr2.Read())
-                                    zhixbj = zhixbj + 1
-                                    If zhixbj = 1 Then
+                                    rowNo = rowNo + 1
+                                    If rowNo = 1 Then
                                         ksmn.Label56.Text = CStr(dr2.Item("考生得分"))
-                                    ElseIf zhixbj = 2 Then
+                                    ElseIf rowNo = 2 Then
                                         ksmn.Label57.Text = CStr(dr2.Item("考生得分"))
-                                    ElseIf zhixbj = 3 Then
+                                    ElseIf rowNo = 3 Then
                                         ksmn.Label58.Text = CStr(dr2.Item("考生得分"))
-                                    ElseIf zhixbj = 4 Then
+                                    ElseIf rowNo = 4 Then
                                         ksmn.Label59.Text = CStr(dr2.Item("考生得分"))
                                     End If
                                 Loop
@@ -343,14 +341,14 @@ L0:
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        ' Because 0 And any value is 0, the first case is chosen whenever CH1 is 0. The second is
-        ' chosen only when CH1 is 5, Label3 reads 5 and Label5 reads 00.
-        Select Case CH1
+        ' Because 0 And any value is 0, the first case is chosen whenever minutesLeft is 0. The second is
+        ' chosen only when minutesLeft is 5, Label3 reads 5 and Label5 reads 00.
+        Select Case minutesLeft
             Case 0 And Label3.Text = "0" And Label5.Text = "59"
                 ' The timer stops before the modal message, so no tick fires while the box is
                 ' open.
                 Timer1.Enabled = False  '"停止计时
-                Dim MMM As Integer = MsgBox("时间已到，点击确定结束考试！", vbOKOnly, "提示信息")
+                MsgBox("时间已到，点击确定结束考试！", vbOKOnly, "提示信息")
                 ksmn.Hide()
                 System.Windows.Forms.Application.DoEvents()
                 Me.Hide()
@@ -359,8 +357,8 @@ L0:
                 System.Windows.Forms.Application.DoEvents()
             Case 5 And Label3.Text = "5" And Label5.Text = "00"
                 Timer1.Enabled = False
-                Dim MMM As Integer = MsgBox("您还有5分钟的操作时间！", vbOKOnly, "提示信息")
-                ' After the five-minute warning the seconds restart at 59. IIIIII is not reset
+                MsgBox("您还有5分钟的操作时间！", vbOKOnly, "提示信息")
+                ' After the five-minute warning the seconds restart at 59. secondTicks is not reset
                 ' here, so it continues from its current count.
                 Label5.Text = "59"
                 Timer1.Enabled = True
@@ -368,22 +366,22 @@ L0:
                 ' For ticks within a minute, the seconds drop by one and are zero-padded to two
                 ' digits. For example, Str(9) is " 9", LTrim makes it "9", "09" follows and Right
                 ' keeps "09".
-                If IIIIII < 60 Then
+                If secondTicks < 60 Then
                     Label5.Text = Microsoft.VisualBasic.Right("0" & LTrim(Str(Val(Label5.Text) - 1)), 2)
-                    IIIIII = IIIIII + 1
+                    secondTicks = secondTicks + 1
                 Else
-                    ' A minute has passed: the minutes are lowered, CH1 is refreshed, and the
+                    ' A minute has passed: the minutes are lowered, minutesLeft is refreshed, and the
                     ' seconds drop once more.
                     Label3.Text = LTrim(Val(Label3.Text) - 1)
                     Label5.Text = Microsoft.VisualBasic.Right("0" & LTrim(Str(Val(Label5.Text) - 1)), 2)
-                    CH1 = Val(Label3.Text)
+                    minutesLeft = Val(Label3.Text)
                     ' When the seconds just reached 00, Exit Select skips the reset, so the bar
-                    ' shows mm:00 for that tick. IIIIII stays at 60, so the next tick takes this
+                    ' shows mm:00 for that tick. secondTicks stays at 60, so the next tick takes this
                     ' branch again.
                     If Label5.Text = "00" Then Exit Select
                     ' The new minute starts at 59 with the tick counter back at 1.
                     Label5.Text = "59"
-                    IIIIII = 1
+                    secondTicks = 1
                 End If
         End Select
     End Sub

@@ -115,7 +115,7 @@ Module MockExamTests
         exam.Show()
         ' The last tick of minute 1: the bar turns to 0 minutes, and the next tick ends the exam.
         exam.Label3.Text = "1"
-        GetType(ExamForm).GetField("IIIIII", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(exam, 60)
+        GetType(ExamForm).GetField("secondTicks", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(exam, 60)
         Dim texts = Program.Answering(Sub()
                                           Dim until = DateTime.Now.AddSeconds(5)
                                           Do Until MyProject.Forms.MainForm.Visible Or DateTime.Now > until
