@@ -92,14 +92,14 @@ Public Class ChapterPracticeForm
             Dim LS_Label(zj) As Label
             Dim LS_TextBox(zj) As TextBox
             Dim LS_RichTop As Integer = 0
-            Dim LS_suibian As Integer = 0
+            Dim LS_Number As Integer = 0
             Do While ls_sjr1.Read()
-                LS_suibian = LS_suibian + 1
+                LS_Number = LS_Number + 1
                 Dim ls_cmd2 As Data.OleDb.OleDbCommand
                 Dim ls_dr2 As Data.OleDb.OleDbDataReader
                 ' Numbers questions 1, 2, 3… in 编号 order. radio_Click and the grid both rely on
                 ' this 序号.
-                ls_cmd2 = New Data.OleDb.OleDbCommand("Update ls_lx Set 序号=" & LS_suibian & " Where 编号=?", conn)
+                ls_cmd2 = New Data.OleDb.OleDbCommand("Update ls_lx Set 序号=" & LS_Number & " Where 编号=?", conn)
                 ls_cmd2.Parameters.AddWithValue("?", ls_sjr1("编号").ToString())
                 ls_dr2 = ls_cmd2.ExecuteReader()
 
@@ -115,7 +115,7 @@ Public Class ChapterPracticeForm
                 ' Keeps the stem up to the first "A、" and drops that marker. For
                 ' "1+1=?A、2B、3C、4D、5", InStr gives 5, Mid(…,1,6) yields "1+1=?A、", and the result
                 ' is "1+1=?". With no "A、", only the number and "." are shown.
-                LS_RichTextBox1.Text = LS_suibian & "." & (IIf(InStr(ls_sjr1("内容"), "A、") > 0, Replace((Mid(ls_sjr1("内容"), 1, InStr(ls_sjr1("内容"), "A、") + 1)), "A、", ""), ""))
+                LS_RichTextBox1.Text = LS_Number & "." & (IIf(InStr(ls_sjr1("内容"), "A、") > 0, Replace((Mid(ls_sjr1("内容"), 1, InStr(ls_sjr1("内容"), "A、") + 1)), "A、", ""), ""))
                 LS_RichTextBox1.ScrollBars = Windows.Forms.RichTextBoxScrollBars.None
                 LS_RichTextBox1.BackColor = Color.White
                 LS_RichTextBox1.Multiline = True
@@ -124,16 +124,16 @@ Public Class ChapterPracticeForm
                 ' Sizes the box at 16 pixels per text line, so with no scroll bars the whole stem
                 ' stays visible.
                 LS_RichTextBox1.Height = (LS_RichTextBox1.Lines.Length) * 16
-                LS_RichTextBox(LS_suibian) = LS_RichTextBox1
+                LS_RichTextBox(LS_Number) = LS_RichTextBox1
                 LS_RichTextBox1.ReadOnly = True
-                Panel2.Controls.Add(LS_RichTextBox(LS_suibian))
+                Panel2.Controls.Add(LS_RichTextBox(LS_Number))
                 LS_PictureBox1.Width = 1192
                 LS_PictureBox1.Left = 3
                 LS_PictureBox1.Top = LS_RichTextBox1.Top + LS_RichTextBox1.Height
 
                 LS_PictureBox1.BackColor = Color.White
-                LS_PictureBox(LS_suibian) = LS_PictureBox1
-                Panel2.Controls.Add(LS_PictureBox(LS_suibian))
+                LS_PictureBox(LS_Number) = LS_PictureBox1
+                Panel2.Controls.Add(LS_PictureBox(LS_Number))
                 ' A picture is optional: it is loaded from dat\VFP<编号>.jpg. Without the file the
                 ' box shrinks to 1 pixel, so the options sit right under the text.
                 Dim s1 As String = Application.StartupPath & "\dat\VFP" & Trim(ls_sjr1("编号")) & ".jpg"
@@ -151,10 +151,10 @@ Public Class ChapterPracticeForm
                 LS_Panel1.Top = LS_PictureBox1.Top + LS_PictureBox1.Height
                 ' The panel's Text holds the question number. radio_Click reads it from the
                 ' clicked button's parent to know which row to update.
-                LS_Panel1.Text = LS_suibian
+                LS_Panel1.Text = LS_Number
                 LS_Panel1.BackColor = Color.White
-                LS_Panel(LS_suibian) = LS_Panel1
-                Panel2.Controls.Add(LS_Panel(LS_suibian))
+                LS_Panel(LS_Number) = LS_Panel1
+                Panel2.Controls.Add(LS_Panel(LS_Number))
                 ' Has five slots, but only indexes 0 to 3 are filled, one per option.
                 Dim LS_Radiobutton(4) As RadioButton
 
@@ -202,8 +202,8 @@ Public Class ChapterPracticeForm
                 LS_Label1.Top = LS_Panel1.Top + LS_Panel1.Height
                 LS_Label1.Height = 1
                 LS_Label1.BackColor = Color.Goldenrod
-                LS_Label(LS_suibian) = LS_Label1
-                Panel2.Controls.Add(LS_Label(LS_suibian))
+                LS_Label(LS_Number) = LS_Label1
+                Panel2.Controls.Add(LS_Label(LS_Number))
                 ' The next question starts 2 pixels below this question's 1-pixel separator line.
                 LS_RichTop = LS_Label1.Top + LS_Label1.Height + 2
 
@@ -254,19 +254,19 @@ Public Class ChapterPracticeForm
             Panel2.Visible = False
             Panel1.Visible = True
             DataGridView1.Visible = True
-            Dim Odbcon As String
+            Dim connString As String
             Dim sSql As String
             Dim Oconnection As OleDb.OleDbConnection
-            Odbcon = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\dat\BST.mdb;Persist Security Info=False;Jet OLEDB:Database Password='DB_PASSWORD'"
-            Oconnection = New OleDb.OleDbConnection(Odbcon)
+            connString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\dat\BST.mdb;Persist Security Info=False;Jet OLEDB:Database Password='DB_PASSWORD'"
+            Oconnection = New OleDb.OleDbConnection(connString)
             Oconnection.Open()
 
             ' ' ' AS 情况 adds an empty fifth column for the √/× marks. The designer columns bind by
             ' DataPropertyName in this order, so cell indexes 0 to 4 are 序号, 内容, 答案, 考生答案, 情况.
             sSql = "Select 序号,内容,答案,考生答案,' ' AS 情况 From ls_lx Order By 序号 Asc"
 
-            Dim OoDbDataApt As OleDb.OleDbDataAdapter
-            OoDbDataApt = New OleDb.OleDbDataAdapter(sSql, Oconnection)
+            Dim da As OleDb.OleDbDataAdapter
+            da = New OleDb.OleDbDataAdapter(sSql, Oconnection)
             Oconnection.Close()
             ''把OleDbDataAdapter的数据填充到一个DataSet中,该DataSet名为"ls_lx"
             Dim MyDs As DataSet
@@ -274,17 +274,16 @@ Public Class ChapterPracticeForm
 
             ' Fill opens and closes the adapter's connection by itself, so it works even though
             ' the connection was closed above.
-            OoDbDataApt.Fill(MyDs, "ls_lx")
+            da.Fill(MyDs, "ls_lx")
 
             ''数据绑定
             DataGridView1.DataSource = MyDs.Tables("ls_lx")
-            Dim a, b, c As Integer
+            Dim a, c As Integer
             DataGridView1.DefaultCellStyle.WrapMode = DataGridViewTriState.True
             ' Wrapping plus AutoResizeRows lets long question text show in full in the 内容 column.
             DataGridView1.AutoResizeRows()
             a = 0
             c = 0
-            b = 0
             DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)
             For i = 0 To (DataGridView1.RowCount - 1)
                 DataGridView1.CurrentCell = DataGridView1.Rows(i).Cells(0)
