@@ -34,9 +34,7 @@ Public Class ChapterPracticeForm2
                 ' single shared Dir iterator, so the listing of this folder starts over; this is
                 ' safe because entries already handled are gone by then.
                 If (GetAttr(CurrDir & File) And vbDirectory) = vbDirectory Then
-                    Dim a As String
-                    a = CurrDir & File
-                    RecurseTree(a)
+                    RecurseTree(CurrDir & File)
                     File = Dir(CurrDir, vbDirectory Or vbNormal Or vbHidden Or vbSystem Or vbReadOnly Or vbVolume)
                 Else
                     ' The attributes are cleared to normal first so Kill can also delete
@@ -82,15 +80,14 @@ Public Class ChapterPracticeForm2
             StrPath = Application.StartupPath & "\dat\vfpzj"   '图片所在的文件夹      
             Dim sjdr As OleDbDataReader = Ciku.ExecuteReader
             Application.DoEvents()
-            Dim avi As Integer = 0
-            Dim odi As Integer = 0
+            Dim rowsRead As Integer = 0
 
             While sjdr.Read
 
                 ' The second pass through the loop leaves the handler, so only the first row is
                 ' ever shown. The Using block still disposes the connection on this early exit.
-                If odi = 1 Then Exit Sub
-                odi = odi + 1
+                If rowsRead = 1 Then Exit Sub
+                rowsRead = rowsRead + 1
                 ' The question number from the row replaces Label304. The previous/next buttons
                 ' later do arithmetic on its last characters.
                 Label304.Text = sjdr("题号")
@@ -243,15 +240,14 @@ Public Class ChapterPracticeForm2
             StrPath = Application.StartupPath & "\dat\vfpzj"   '图片所在的文件夹      
             Dim sjdr As OleDbDataReader = Ciku.ExecuteReader
             Application.DoEvents()
-            Dim avi As Integer = 0
-            Dim odi As Integer = 0
+            Dim rowsRead As Integer = 0
 
             While sjdr.Read
 
                 ' A chapter/number pair is expected to match at most one row; any further row ends
                 ' the handler here.
-                If odi = 1 Then Exit Sub
-                odi = odi + 1
+                If rowsRead = 1 Then Exit Sub
+                rowsRead = rowsRead + 1
                 Label304.Text = sjdr("题号")
                 If Label301.Text = "VFP" Then
                     LinkLabel1.Text = "练习文件夹C:\VFPLX\" & Label304.Text
@@ -431,13 +427,12 @@ Public Class ChapterPracticeForm2
             StrPath = Application.StartupPath & "\dat\vfpzj"   '图片所在的文件夹      
             Dim sjdr As OleDbDataReader = Ciku.ExecuteReader
             Application.DoEvents()
-            Dim avi As Integer = 0
-            Dim odi As Integer = 0
+            Dim rowsRead As Integer = 0
 
             While sjdr.Read
 
-                If odi = 1 Then Exit Sub
-                odi = odi + 1
+                If rowsRead = 1 Then Exit Sub
+                rowsRead = rowsRead + 1
                 Label304.Text = sjdr("题号")
                 If Label301.Text = "VFP" Then
                     LinkLabel1.Text = "练习文件夹C:\VFPLX\" & Label304.Text
@@ -529,7 +524,7 @@ Public Class ChapterPracticeForm2
     Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Strips the five-character prefix to get the folder path and opens it in Explorer. The
         ' path is quoted so it survives spaces.
-        Shell("Explorer """ & Mid(LinkLabel1.Text, 6) & """", 1)
+        Shell("Explorer """ & Mid(LinkLabel1.Text, 6) & """", AppWinStyle.NormalFocus)
         Application.DoEvents()
     End Sub
 
@@ -548,7 +543,6 @@ Public Class ChapterPracticeForm2
         sw.Flush()
         sw.Close() : sw = Nothing
         Application.DoEvents()
-        Dim Sy As String = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
         Dim Myprocess As Process
         Dim startinfo As New ProcessStartInfo
         ' The grader is started from the dat folder next to the application.
@@ -588,10 +582,10 @@ Public Class ChapterPracticeForm2
         sw.Flush()
         sw.Close() : sw = Nothing
         Application.DoEvents()
-        ' VFP6 starts in a normal, focused window (style 1). Shell does not wait for it, so the
+        ' VFP6 starts in a normal, focused window. Shell does not wait for it, so the
         ' form stays usable while it runs; the VFP6 checks in the other handlers guard against
         ' this.
-        Shell("""" & Application.StartupPath & "\Vfp98\VFP6.EXE""", 1)
+        Shell("""" & Application.StartupPath & "\Vfp98\VFP6.EXE""", AppWinStyle.NormalFocus)
         Application.DoEvents()
     End Sub
 

@@ -38,6 +38,6 @@ Public Class ksmn
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Shell("Explorer """ & Mid(LinkLabel1.Text, 6) & """", 1)
+        Shell("Explorer """ & Mid(LinkLabel1.Text, 6) & """", AppWinStyle.NormalFocus)
     End Sub
 End Class
