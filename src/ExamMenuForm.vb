@@ -61,10 +61,10 @@ Public Class ExamMenuForm
             GroupBox1.Top = 62
             GroupBox1.Visible = True
         Else
-            Dim sststr As String
-            Dim lngJjjhh As Long
+            Dim rarCommand As String
+            Dim processId As Long
             Dim conn As New OleDb.OleDbConnection()
-            Dim dr As OleDbCommand
+            Dim writeCmd As OleDbCommand
             Dim cmd As OleDbCommand
             Dim cmd1 As OleDbCommand
             Dim drr As OleDbDataReader = Nothing
@@ -80,10 +80,10 @@ Public Class ExamMenuForm
             ' ".rar"; the rar switches extract with stored paths (x, -r), overwrite without asking
             ' (-o+ -y), run in the background (-ibck), take the archive password from -p and write
             ' under c:\.
-            sststr = """" & Application.StartupPath & "\Rar.exe"" x """ & Application.StartupPath & "\dat\" & Microsoft.VisualBasic.Left(Label5.Text, 4) & Microsoft.VisualBasic.Right(Label5.Text, 4) & ".rar"" -p<ARCHIVE_PASSWORD> -r -o+ -ibck -y c:\"
+            rarCommand = """" & Application.StartupPath & "\Rar.exe"" x """ & Application.StartupPath & "\dat\" & Microsoft.VisualBasic.Left(Label5.Text, 4) & Microsoft.VisualBasic.Right(Label5.Text, 4) & ".rar"" -p<ARCHIVE_PASSWORD> -r -o+ -ibck -y c:\"
             ' Shell returns the started program's task ID at once without waiting, so extraction
             ' can still be running while the database work below proceeds.
-            lngJjjhh = Shell(sststr, AppWinStyle.Hide)
+            processId = Shell(rarCommand, AppWinStyle.Hide)
             Application.DoEvents()
             ' One Jet 4.0 connection to the password-protected BST.mdb in the dat folder serves
             ' every count, select and insert in this handler.
@@ -93,8 +93,8 @@ Public Class ExamMenuForm
             ' Emptying ls first makes the new draw replace the previous session's questions; the
             ' statement runs through ExecuteReader, and closing that reader at once frees the
             ' connection for the next command.
-            dr = New OleDbCommand("Delete From ls", conn)
-            drr = dr.ExecuteReader
+            writeCmd = New OleDbCommand("Delete From ls", conn)
+            drr = writeCmd.ExecuteReader
             Application.DoEvents()
             drr.Close()
             drr = Nothing
@@ -111,17 +111,17 @@ Public Class ExamMenuForm
             dtb = dset.Tables("ggjc")
             I_J = 0 : dd = "" : i = 0
             Dim dtCount As Integer
-            Dim dr9 As Object
+            Dim row As Object
             dtCount = dtb.Rows.Count
             ' Randomize seeds Rnd from the system timer, so separate sessions get different
             ' sequences.
             Randomize()
-            For Each dr9 In dtb.Rows
+            For Each row In dtb.Rows
                 ' Rnd's argument, the row's ID, matters only by its sign: positive continues the
                 ' sequence, zero repeats the last value, negative reseeds. The result in [0,1) is
                 ' scaled to 1..row count; with 20 rows and Rnd 0.37 it is Int(7.4 + 1) = 8, which
                 ' is then used as an ID, so ggjc IDs are expected to run from 1 to the row count.
-                i = Int(Rnd(dr9("ID")) * dtCount + 1)
+                i = Int(Rnd(row("ID")) * dtCount + 1)
                 ' dd is a comma-prefixed list such as ",8,3" of indexes already taken; an index
                 ' found in it is skipped and does not count.
                 If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
@@ -135,23 +135,23 @@ Public Class ExamMenuForm
                         ' The six copied fields go in as positional "?" parameters whose order
                         ' must match the column list, since OleDb binds by position and ignores
                         ' the names; 考生答案 starts empty, 序号 at 0, and ID takes the drawn index.
-                        dr = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
+                        writeCmd = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
                         ' IIf evaluates both branches before choosing; a null 编号 becomes "0" and
                         ' any other null field becomes "", so every parameter is a string.
-                        dr.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
-                        dr.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
-                        dr.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
-                        dr.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
-                        dr.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
-                        dr.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
+                        writeCmd.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
+                        writeCmd.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
+                        writeCmd.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
+                        writeCmd.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
+                        writeCmd.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
+                        writeCmd.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
                         ' The insert runs through ExecuteReader, and the reader is closed straight
                         ' away before the command is dropped.
-                        dataread = dr.ExecuteReader
+                        dataread = writeCmd.ExecuteReader
                         Application.DoEvents()
                         dataread.Close()
                         dataread = Nothing
-                        dr.Cancel()
-                        dr = Nothing
+                        writeCmd.Cancel()
+                        writeCmd = Nothing
                     Loop
                     drr.Close()
                     drr = Nothing
@@ -200,19 +200,19 @@ Public Class ExamMenuForm
                             drr = cmd.ExecuteReader
                             Application.DoEvents()
                             Do While drr.Read
-                                dr = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
-                                dr.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
-                                dr.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
-                                dr.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
-                                dr.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
-                                dr.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
-                                dr.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
-                                dataread = dr.ExecuteReader
+                                writeCmd = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
+                                writeCmd.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
+                                writeCmd.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
+                                writeCmd.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
+                                writeCmd.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
+                                writeCmd.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
+                                writeCmd.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
+                                dataread = writeCmd.ExecuteReader
                                 Application.DoEvents()
                                 dataread.Close()
                                 dataread = Nothing
-                                dr.Cancel()
-                                dr = Nothing
+                                writeCmd.Cancel()
+                                writeCmd = Nothing
                             Loop
                             drr.Close()
                             drr = Nothing
@@ -246,19 +246,19 @@ Public Class ExamMenuForm
                             drr = cmd.ExecuteReader
                             Application.DoEvents()
                             Do While drr.Read
-                                dr = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
-                                dr.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
-                                dr.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
-                                dr.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
-                                dr.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
-                                dr.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
-                                dr.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
-                                dataread = dr.ExecuteReader
+                                writeCmd = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
+                                writeCmd.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
+                                writeCmd.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
+                                writeCmd.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
+                                writeCmd.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
+                                writeCmd.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
+                                writeCmd.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
+                                dataread = writeCmd.ExecuteReader
                                 Application.DoEvents()
                                 dataread.Close()
                                 dataread = Nothing
-                                dr.Cancel()
-                                dr = Nothing
+                                writeCmd.Cancel()
+                                writeCmd = Nothing
                             Loop
                             drr.Close()
                             drr = Nothing
@@ -295,19 +295,19 @@ Public Class ExamMenuForm
                             drr = cmd.ExecuteReader
                             Application.DoEvents()
                             Do While drr.Read
-                                dr = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
-                                dr.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
-                                dr.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
-                                dr.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
-                                dr.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
-                                dr.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
-                                dr.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
-                                dataread = dr.ExecuteReader
+                                writeCmd = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
+                                writeCmd.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
+                                writeCmd.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
+                                writeCmd.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
+                                writeCmd.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
+                                writeCmd.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
+                                writeCmd.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
+                                dataread = writeCmd.ExecuteReader
                                 Application.DoEvents()
                                 dataread.Close()
                                 dataread = Nothing
-                                dr.Cancel()
-                                dr = Nothing
+                                writeCmd.Cancel()
+                                writeCmd = Nothing
                             Loop
                             drr.Close()
                             drr = Nothing
@@ -377,10 +377,10 @@ Public Class ExamMenuForm
         '重新抽题
         Kill("C:\WEXAM\2766" & Microsoft.VisualBasic.Right(Label5.Text, 4) & "\*.*")
         Application.DoEvents()
-        Dim sststr1 As String
-        Dim lngJjjhh1 As Long
+        Dim rarCommand As String
+        Dim processId As Long
         Dim conn As New OleDb.OleDbConnection()
-        Dim dr As OleDbCommand
+        Dim writeCmd As OleDbCommand
         Dim cmd As OleDbCommand
         Dim cmd1 As OleDbCommand
         Dim drr As OleDbDataReader = Nothing
@@ -392,22 +392,22 @@ Public Class ExamMenuForm
         Dim I_J As Integer
         Dim dd As String
         Dim dataread As OleDbDataReader
-        sststr1 = """" & Application.StartupPath & "\Rar.exe"" x """ & Application.StartupPath & "\dat\" & Microsoft.VisualBasic.Left(Label5.Text, 4) & Microsoft.VisualBasic.Right(Label5.Text, 4) & ".rar"" -p<ARCHIVE_PASSWORD> -r -o+ -ibck -y c:\"
+        rarCommand = """" & Application.StartupPath & "\Rar.exe"" x """ & Application.StartupPath & "\dat\" & Microsoft.VisualBasic.Left(Label5.Text, 4) & Microsoft.VisualBasic.Right(Label5.Text, 4) & ".rar"" -p<ARCHIVE_PASSWORD> -r -o+ -ibck -y c:\"
         ' Directory.Delete without recursion needs an empty folder; Kill above removes only files,
         ' so a leftover subfolder makes this throw and ends the handler before anything is
         ' extracted or drawn.
         Directory.Delete("C:\WEXAM\2766" & Microsoft.VisualBasic.Right(Label5.Text, 4))
         ' Extraction recreates the candidate's files from the same archive, and as in the Confirm
         ' handler Shell does not wait for it to finish.
-        lngJjjhh1 = Shell(sststr1, AppWinStyle.Hide)
+        processId = Shell(rarCommand, AppWinStyle.Hide)
         Application.DoEvents()
         conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\dat\BST.mdb;Persist Security Info=False;Jet OLEDB:Database Password='<DB_PASSWORD>'"
         conn.Open()
         Application.DoEvents()
         ' ls is cleared so the redrawn questions do not mix with the unfinished session's rows and
         ' answers.
-        dr = New OleDbCommand("Delete From ls", conn)
-        drr = dr.ExecuteReader
+        writeCmd = New OleDbCommand("Delete From ls", conn)
+        drr = writeCmd.ExecuteReader
         Application.DoEvents()
         drr.Close()
         drr = Nothing
@@ -425,13 +425,13 @@ Public Class ExamMenuForm
 
         I_J = 0 : dd = "" : i = 0
         Dim dtCount2 As Integer
-        Dim dr7 As Object
+        Dim row As Object
         dtCount2 = dtb.Rows.Count
         Randomize()
-        For Each dr7 In dtb.Rows
+        For Each row In dtb.Rows
             ' The same scaling as in the Confirm handler maps Rnd to an ID from 1 to the ggjc row
             ' count.
-            i = Int(Rnd(dr7("ID")) * dtCount2 + 1)
+            i = Int(Rnd(row("ID")) * dtCount2 + 1)
             If InStr(dd & ",", "," & Trim(Str(i)) & ",") = 0 Then
                 I_J = I_J + 1
                 cmd1 = New OleDbCommand("Select * From ggjc Where ID=" & i, conn)
@@ -440,19 +440,19 @@ Public Class ExamMenuForm
                 Do While drr.Read
                     ' Each copied row starts with an empty 考生答案, so answers from the abandoned
                     ' session are not carried over.
-                    dr = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
-                    dr.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
-                    dr.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
-                    dr.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
-                    dr.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
-                    dr.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
-                    dr.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
-                    dataread = dr.ExecuteReader
+                    writeCmd = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
+                    writeCmd.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
+                    writeCmd.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
+                    writeCmd.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
+                    writeCmd.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
+                    writeCmd.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
+                    writeCmd.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
+                    dataread = writeCmd.ExecuteReader
                     Application.DoEvents()
                     dataread.Close()
                     dataread = Nothing
-                    dr.Cancel()
-                    dr = Nothing
+                    writeCmd.Cancel()
+                    writeCmd = Nothing
                 Loop
                 drr.Close()
                 drr = Nothing
@@ -492,19 +492,19 @@ Public Class ExamMenuForm
                         drr = cmd.ExecuteReader
                         Application.DoEvents()
                         Do While drr.Read
-                            dr = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
-                            dr.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
-                            dr.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
-                            dr.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
-                            dr.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
-                            dr.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
-                            dr.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
-                            dataread = dr.ExecuteReader
+                            writeCmd = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
+                            writeCmd.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
+                            writeCmd.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
+                            writeCmd.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
+                            writeCmd.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
+                            writeCmd.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
+                            writeCmd.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
+                            dataread = writeCmd.ExecuteReader
                             Application.DoEvents()
                             dataread.Close()
                             dataread = Nothing
-                            dr.Cancel()
-                            dr = Nothing
+                            writeCmd.Cancel()
+                            writeCmd = Nothing
                         Loop
                         drr.Close()
                         drr = Nothing
@@ -539,19 +539,19 @@ Public Class ExamMenuForm
                         drr = cmd.ExecuteReader
                         Application.DoEvents()
                         Do While drr.Read
-                            dr = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
-                            dr.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
-                            dr.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
-                            dr.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
-                            dr.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
-                            dr.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
-                            dr.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
-                            dataread = dr.ExecuteReader
+                            writeCmd = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
+                            writeCmd.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
+                            writeCmd.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
+                            writeCmd.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
+                            writeCmd.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
+                            writeCmd.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
+                            writeCmd.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
+                            dataread = writeCmd.ExecuteReader
                             Application.DoEvents()
                             dataread.Close()
                             dataread = Nothing
-                            dr.Cancel()
-                            dr = Nothing
+                            writeCmd.Cancel()
+                            writeCmd = Nothing
                         Loop
                         drr.Close()
                         drr = Nothing
@@ -586,19 +586,19 @@ Public Class ExamMenuForm
                         drr = cmd.ExecuteReader
                         Application.DoEvents()
                         Do While drr.Read
-                            dr = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
-                            dr.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
-                            dr.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
-                            dr.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
-                            dr.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
-                            dr.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
-                            dr.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
-                            dataread = dr.ExecuteReader
+                            writeCmd = New OleDbCommand("Insert Into ls(编号,章节,内容,答案,模考,试题分析,考生答案,序号,ID) Values(?,?,?,?,?,?,'',0," & i & ")", conn)
+                            writeCmd.Parameters.AddWithValue("编号", CStr(IIf(IsDBNull(drr.Item("编号")) = True, 0, drr.Item("编号"))))
+                            writeCmd.Parameters.AddWithValue("章节", CStr(IIf(IsDBNull(drr.Item("章节")) = True, "", drr.Item("章节"))))
+                            writeCmd.Parameters.AddWithValue("内容", CStr(IIf(IsDBNull(drr.Item("内容")) = True, "", drr.Item("内容"))))
+                            writeCmd.Parameters.AddWithValue("答案", CStr(IIf(IsDBNull(drr.Item("答案")) = True, "", drr.Item("答案"))))
+                            writeCmd.Parameters.AddWithValue("模考", CStr(IIf(IsDBNull(drr.Item("模考")) = True, "", drr.Item("模考"))))
+                            writeCmd.Parameters.AddWithValue("试题分析", CStr(IIf(IsDBNull(drr.Item("试题分析")) = True, "", drr.Item("试题分析"))))
+                            dataread = writeCmd.ExecuteReader
                             Application.DoEvents()
                             dataread.Close()
                             dataread = Nothing
-                            dr.Cancel()
-                            dr = Nothing
+                            writeCmd.Cancel()
+                            writeCmd = Nothing
                         Loop
                         drr.Close()
                         drr = Nothing
@@ -680,7 +680,7 @@ Public Class ExamMenuForm
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         '自动更新ID号
-        Dim dr As OleDbCommand
+        Dim cmd As OleDbCommand
         Dim drr As OleDbDataReader
         Dim drr2 As OleDbDataReader
         Dim myID As Integer
@@ -691,22 +691,22 @@ Public Class ExamMenuForm
             ' of five rows ends with IDs 1 to 5. Codes such as '02_1' and '09' are not matched by
             ' this loop.
             For myZ = 1 To 8
-                dr = New OleDbCommand("select * from access_xzt Where 章节='0" & Trim(Str(myZ)) & "' Order By 编号 Asc", conn)
-                drr = dr.ExecuteReader
+                cmd = New OleDbCommand("select * from access_xzt Where 章节='0" & Trim(Str(myZ)) & "' Order By 编号 Asc", conn)
+                drr = cmd.ExecuteReader
                 ' Numbering restarts at 1 for every chapter.
                 myID = 0
                 Do While drr.Read
                     myID = myID + 1
                     ' The update is keyed on 编号 passed as a string; if two rows share a 编号, the
                     ' second update renumbers both, so both end up with the later ID.
-                    dr = New OleDbCommand("Update access_xzt Set ID=" & myID & " Where 编号=?", conn)
-                    dr.Parameters.AddWithValue("编号", Convert.ToString(drr.Item("编号")))
+                    cmd = New OleDbCommand("Update access_xzt Set ID=" & myID & " Where 编号=?", conn)
+                    cmd.Parameters.AddWithValue("编号", Convert.ToString(drr.Item("编号")))
                     ' The update runs through ExecuteReader and its reader is closed at once,
                     ' while drr keeps reading the chapter.
-                    drr2 = dr.ExecuteReader
+                    drr2 = cmd.ExecuteReader
                     drr2.Close()
                     drr2 = Nothing
-                    dr = Nothing
+                    cmd = Nothing
                 Loop
                 drr.Close()
                 drr = Nothing
