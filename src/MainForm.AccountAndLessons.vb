@@ -197,7 +197,7 @@ L0:
     End Sub
 
     Private Sub TreeView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeView1.DoubleClick
-        Dim a As String, aInt As Long
+        Dim rarCommand As String, processId As Long
         If Label36.Text = "" Then MsgBox("请选择课堂后操作！", MsgBoxStyle.Exclamation, "提示信息") : Exit Sub
         If Me.TreeView1.SelectedNode.Parent Is Nothing Then
             MsgBox("请选择下面的具体课堂后操作！", MsgBoxStyle.Exclamation, "提示信息") : Exit Sub
@@ -213,10 +213,10 @@ L0:
         GroupBox3.Left = 120 : GroupBox3.Top = 100
         GroupBox3.Visible = True
         My.Application.DoEvents()
-        a = """" & Application.StartupPath & _
+        rarCommand = """" & Application.StartupPath & _
                    "\Rar.exe"" x """ & Application.StartupPath & "\dat\" & _
                    Mid(Label36.Text, 1, 4) & ".rar"" -pRAR_PASSWORD_PLACEHOLDER -r -o+ -ibck -y c:\"
-        aInt = Shell(a, vbHide, True, -1) '' -1 infinite = True
+        processId = Shell(rarCommand, vbHide, True, -1) '' -1 infinite = True
         ''等待解压完成后打开课堂
         Shell("""" & Application.StartupPath & "\WebEx\atauthor.exe"" C:\VFPKT\KT.WRF", vbNormalNoFocus, False, -1)
         ''显示为可用窗口

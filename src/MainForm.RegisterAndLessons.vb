@@ -40,15 +40,15 @@ Partial Public Class MainForm
             Button9.Text = "取消修改"
         Else
             If (Len(Trim(TextBox3.Text)) = 0) Or (Len(Trim(TextBox4.Text)) = 0) Or (Len(Trim(TextBox5.Text)) = 0) Or (Len(Trim(TextBox6.Text)) = 0) Or (Len(Trim(TextBox8.Text)) = 0) Or (Len(Trim(TextBox10.Text)) = 0) Or (Len(Trim(TextBox9.Text)) = 0) Or (Len(Trim(ComboBox2.Text)) = 0) Then
-                MsgBox("您输入的信息不完整，请输入后确定！", 48, "提示信息")
+                MsgBox("您输入的信息不完整，请输入后确定！", MsgBoxStyle.Exclamation, "提示信息")
             Else
                 If Trim(TextBox6.Text) <> Trim(TextBox5.Text) Then
-                    MsgBox("两次输入的密码不一致，请重新输入！", 48, "提示信息")
+                    MsgBox("两次输入的密码不一致，请重新输入！", MsgBoxStyle.Exclamation, "提示信息")
                 Else
-                    Resp = MsgBox("● 因为本软件验证后只能在您提交信息的计算机使用，" & vbCrLf & vbCrLf & "   所以你确认是在这台计算机上学习使用吗？", 52, "重要提示")
-                    If Resp = 6 Then
-                        Resp = MsgBox("你确认添加的数据信息正确并提交使用权限请求吗？", 52, "提示信息")
-                        If Resp = 6 Then
+                    Resp = MsgBox("● 因为本软件验证后只能在您提交信息的计算机使用，" & vbCrLf & vbCrLf & "   所以你确认是在这台计算机上学习使用吗？", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, "重要提示")
+                    If Resp = MsgBoxResult.Yes Then
+                        Resp = MsgBox("你确认添加的数据信息正确并提交使用权限请求吗？", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, "提示信息")
+                        If Resp = MsgBoxResult.Yes Then
                             I = 0
                             Me.Enabled = False
                             GroupBox3.Text = ""
@@ -133,7 +133,7 @@ Partial Public Class MainForm
                                         Button9.Text = "删  除"
                                         LinkLabel3.Width = 125
                                         LinkLabel3.Text = "◇等待审核注册中◇"
-                                        MsgBox("您已完成注册信息提交，请等待为您审核并放开本机使用及在线学习(可用手机)权限！" & vbCrLf & vbCrLf & "请记住您的用户名和密码。", 48, "提示信息")
+                                        MsgBox("您已完成注册信息提交，请等待为您审核并放开本机使用及在线学习(可用手机)权限！" & vbCrLf & vbCrLf & "请记住您的用户名和密码。", MsgBoxStyle.Exclamation, "提示信息")
                                     End If
                                     DR.Close()
                                     DR = Nothing
@@ -183,12 +183,12 @@ Partial Public Class MainForm
                                     ComboBox2.Enabled = False
                                     Button8.Text = "修  改"
                                     Button9.Text = "删  除"
-                                    MsgBox("您已完成修改的注册信息提交，请等待为您审核并放开本机使用及在线学习(可用手机)权限！" & vbCrLf & vbCrLf & "请记住您的用户名和密码。", 48, "提示信息")
+                                    MsgBox("您已完成修改的注册信息提交，请等待为您审核并放开本机使用及在线学习(可用手机)权限！" & vbCrLf & vbCrLf & "请记住您的用户名和密码。", MsgBoxStyle.Exclamation, "提示信息")
                                 End If
                                 Cn.Close()
                             End Using
                             If I = 1 Then
-                                MsgBox("您输入的这个用户名已被注册，请换一个用户名后操作！", 48, "提示信息")
+                                MsgBox("您输入的这个用户名已被注册，请换一个用户名后操作！", MsgBoxStyle.Exclamation, "提示信息")
                                 TextBox4.Focus()
                             End If
                             GroupBox3.Visible = False
@@ -203,7 +203,7 @@ l1:
         Me.Enabled = True
         GroupBox3.Visible = False
         MsgBox("●此项需要连接网络使用，有两种情况不能确认操作：" & vbCrLf & vbCrLf & "1、您当前没有连接网络；" & vbCrLf & _
-        "2、启明服务器临时维护(正常不超过一个工作日恢复)。" & vbCrLf & vbCrLf & " 启明软件业务QQ：10000000     电话：13800000000", 48, "提示信息")
+        "2、启明服务器临时维护(正常不超过一个工作日恢复)。" & vbCrLf & vbCrLf & " 启明软件业务QQ：10000000     电话：13800000000", MsgBoxStyle.Exclamation, "提示信息")
      
     End Sub
 

@@ -199,7 +199,7 @@ Partial Public Class MainForm
         Dim myDR As OleDbDataReader
         Dim myCmd1 As OleDbCommand
         Dim myDR1 As OleDbDataReader
-        Dim ykg As Integer
+        Dim outdated As Integer
         If Label2.Text = "用户名称：试用用户" Then
             MsgBox("试用用户不能进行版本更新检查！", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "提示信息")
             Exit Sub
@@ -248,7 +248,7 @@ Partial Public Class MainForm
             connn.Close()
             result = Nothing
         End Using
-        ykg = 0
+        outdated = 0
         Using myCon1 As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + Application.StartupPath + "\dat\BST.mdb;Persist Security Info=False;Jet OLEDB:Database Password='YOUR_MDB_PASSWORD'")
             myCon1.Open()
             My.Application.DoEvents()
@@ -258,7 +258,7 @@ Partial Public Class MainForm
             My.Application.DoEvents()
             While myDR1.Read
                 If Trim(CStr(myDR1.Item("当前版本"))) <> Trim(CStr(myDR1.Item("服务器版本"))) Then
-                    ykg = ykg + 1
+                    outdated = outdated + 1
                 End If
                 My.Application.DoEvents()
             End While
@@ -266,7 +266,7 @@ Partial Public Class MainForm
             myCon1.Close()
             myDR1 = Nothing
         End Using
-        If ykg = 0 Then
+        If outdated = 0 Then
             Label5.Text = "您现在用的已经是最新版本了!"
             Button5.Visible = False
         Else

@@ -60,7 +60,7 @@ Partial Public Class MainForm
     ''' listing comes back empty.
     ''' </summary>
     Sub RecurseTree(ByVal CurrPath As String)
-        Dim FileName, file As String
+        Dim FileName As String
         Dim DirName As String
         Dim Attr As Integer
 
@@ -85,10 +85,8 @@ Partial Public Class MainForm
                 ' 16 gives 16 And 16 = 16, so it recurses; a read-only file with Attr 1 gives 0,
                 ' so it takes the delete branch.
                 If (Attr And FileAttribute.Directory) Then
-                    file = DirName & FileName
-
                     '子文件夹需要递归检索
-                    Call RecurseTree(file)
+                    Call RecurseTree(DirName & FileName)
                     ' Dir keeps one shared listing, and the recursive call replaces it, so a bare
                     ' Dir() here would not continue this folder. The listing restarts from the top
                     ' instead. The subfolder just removed no longer appears, so the restart moves
