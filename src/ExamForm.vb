@@ -154,11 +154,11 @@ L0:
                         ' correct can never exceed answered, so this branch is the no-answers case. It
                         ' prints counts only and avoids dividing by zero.
                         If correct = 0 And answered = 0 Then
-                            ksmn.Label60.Text = "共:" & CStr(ksmn.DataGridView1.RowCount) & "题  做了:" & CStr(answered) & " 道题 做对的:" & CStr(correct) & "道题"
+                            ksmn.Label60.Text = "共:" & ksmn.DataGridView1.RowCount & "题  做了:" & answered & " 道题 做对的:" & correct & "道题"
                         Else
                             ' For example, 40 rows with 30 answered and 24 correct gives
                             ' 正确率:80.00%, because 24 / 30 * 100 is formatted as 0.00.
-                            ksmn.Label60.Text = "共:" & CStr(ksmn.DataGridView1.RowCount) & "题  做了:" & CStr(answered) & "道题 做对的:" & CStr(correct) & "道题" & "  正确率:" & Format(correct / answered * 100, "0.00") & "%"
+                            ksmn.Label60.Text = "共:" & ksmn.DataGridView1.RowCount & "题  做了:" & answered & "道题 做对的:" & correct & "道题" & "  正确率:" & Format(correct / answered * 100, "0.00") & "%"
                         End If
                         Dim conn1 As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\dat\BST.mdb;Persist Security Info=False;Jet OLEDB:Database Password='<db-password>'")
                         Using conn1
@@ -205,7 +205,7 @@ L0:
                                 ' The total is the Val sum of the four labels, so an empty label
                                 ' counts as 0. For example, scores of 24, 18, 30 and 20 show
                                 ' 总成绩：92 分.
-                                ksmn.Label50.Text = "总成绩：" & CStr(Val(ksmn.Label56.Text) + Val(ksmn.Label57.Text) + Val(ksmn.Label58.Text) + Val(ksmn.Label59.Text)) & " 分"
+                                ksmn.Label50.Text = "总成绩：" & Val(ksmn.Label56.Text) + Val(ksmn.Label57.Text) + Val(ksmn.Label58.Text) + Val(ksmn.Label59.Text) & " 分"
                             End Using
                             ksmn.RadioButton6.Checked = True
                             System.Windows.Forms.Application.DoEvents()
